@@ -9,19 +9,19 @@ Partial Public Class Main
     ''' <summary>
     ''' Full executable paths that have already had a block rule added.
     ''' </summary>
-    Public tempblock As List(Of String)
+    Public tempblock As New List(Of String)
     ''' <summary>
     ''' Full executable paths of trusted programs, saved to rules.db with rulesafe.
     ''' </summary>
-    Public safelist As List(Of String)
+    Public safelist As New List(Of String)
     ''' <summary>
     ''' Full executable paths of blocked programs, saved to rules.db with ruleblock.
     ''' </summary>
-    Public blocklist As List(Of String)
+    Public blocklist As New List(Of String)
     ''' <summary>
     ''' While false, the firewall loop stops scanning its current netstat snapshot.
     ''' </summary>
-    Public blockedfire As Boolean
+    Public blockedfire As Boolean = True
     ''' <summary>
     ''' True only while loadingsettings is running.
     ''' </summary>
@@ -33,8 +33,8 @@ Partial Public Class Main
     Dim paranoidm, safem, normalm As String
     Dim networkterminate As String
     Public needpro As String
-    Public rulesafe As String
-    Public ruleblock As String
+    Public rulesafe As String = "allow"
+    Public ruleblock As String = "block"
 
     Friend WithEvents Label23 As System.Windows.Forms.Label
     Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
@@ -419,7 +419,7 @@ Partial Public Class Main
             MsgBox(needpro, MsgBoxStyle.Information)
         End If
     End Sub
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         ' The language is saved before load_lng runs.
         My.Settings.lang = ComboBox1.SelectedItem
         My.Settings.Save()
@@ -432,7 +432,7 @@ Partial Public Class Main
             MsgBox(needpro, MsgBoxStyle.Information)
         End If
     End Sub
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox1.CheckedChanged
         If Not loadsett = True Then
             If CheckBox1.Checked = True Then
                 My.Settings.startup = True
@@ -533,7 +533,7 @@ Partial Public Class Main
             End Try
         End If
     End Sub
-    Private Sub CheckBox3_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckBox3_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox3.CheckedChanged
         If CheckBox3.Checked = True Then
             My.Settings.gamemode = True
         Else
@@ -541,7 +541,7 @@ Partial Public Class Main
         End If
         My.Settings.Save()
     End Sub
-    Private Sub CheckBox22_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckBox22_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox22.CheckedChanged
         If Not loadsett = True Then
             If My.Settings.pro = True Then
                 If CheckBox22.Checked = True Then
@@ -564,7 +564,7 @@ Partial Public Class Main
             End If
         End If
     End Sub
-    Private Sub CheckBox4_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckBox4_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox4.CheckedChanged
         If CheckBox4.Checked = True Then
             My.Settings.update = True
         Else
@@ -572,7 +572,7 @@ Partial Public Class Main
         End If
         My.Settings.Save()
     End Sub
-    Private Sub CheckBox6_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckBox6_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox6.CheckedChanged
         If CheckBox6.Checked = True Then
             ' checkstatus runs with the new firewall setting already set, before it is saved.
             My.Settings.firewall = True

@@ -3,7 +3,18 @@ Imports System.IO
 Partial Public Class Main
     Private WithEvents vendordownlaod As WebClient
     Private WithEvents compdownlaod As WebClient
-    Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public accessdenied, allowd, blockd, alreadychecking, btnlic, btnpro, checkint, freev, prov, giveaway As String
+    Public newversion, nsecure, secure, rulesuccess, sure, updated, ransomwarn As String
+    Public errormsg, updcancel, wasblocked As String
+    Public licenseallow, monitorallow, settingsallow, updateallow As Boolean
+    Dim silent, drag, loadedupd As Boolean
+    Dim vendorupdatec As Boolean = True
+    Dim compupdatec As Boolean = True
+    Dim vendorupd, compupd As String
+    Dim mousex, mousey As Integer
+    Dim malvendor As New List(Of String)
+    Dim complist As New List(Of String)
+    Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim args As String() = Environment.GetCommandLineArgs()
         For i = 1 To args.Length - 1
@@ -147,7 +158,7 @@ Partial Public Class Main
         rtpthread.Start()
     End Sub
 
-    Private Sub Main_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Main_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Settings.Save()
         If e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
@@ -176,42 +187,42 @@ Partial Public Class Main
     Private Sub Label9_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label36.MouseLeave, Label9.MouseLeave
         sender.ForeColor = Color.WhiteSmoke
     End Sub
-    Private Sub NotifyIcon1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub NotifyIcon1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NotifyIcon1.MouseDoubleClick
         Me.ShowInTaskbar = True
         Me.Show()
     End Sub
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Close()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.WindowState = FormWindowState.Minimized
     End Sub
-    Private Sub Panel22_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Panel22_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel22.Paint
         ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.FromArgb(20, 20, 20), ButtonBorderStyle.Solid)
     End Sub
-    Private Sub BottomDockInfo_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub BottomDockInfo_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles BottomDockInfo.Paint
         ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.FromArgb(35, 35, 35), ButtonBorderStyle.Solid)
     End Sub
 
-    Private Sub FormMenu_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub FormMenu_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FormMenu.MouseDown
         drag = True
         mousex = Windows.Forms.Cursor.Position.X - Me.Left
         mousey = Windows.Forms.Cursor.Position.Y - Me.Top
     End Sub
 
-    Private Sub FormMenu_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub FormMenu_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FormMenu.MouseMove
         If drag Then
             Me.Top = Windows.Forms.Cursor.Position.Y - mousey
             Me.Left = Windows.Forms.Cursor.Position.X - mousex
         End If
     End Sub
 
-    Private Sub FormMenu_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub FormMenu_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FormMenu.MouseUp
         drag = False
     End Sub
 
-    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If (My.Settings.passwordset) Then
             If (My.Settings.protectlicense) Then
                 login.formw = "license"
@@ -247,7 +258,7 @@ Partial Public Class Main
         toolboxtab.BringToFront()
     End Sub
 
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         If (My.Settings.passwordset) Then
             If (My.Settings.protectsett) Then
                 login.formw = "settings"
@@ -280,7 +291,7 @@ Partial Public Class Main
 #End Region
 
 #Region "Update_interface"
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         If My.Settings.passwordset Then
             If My.Settings.protectupd Then
                 login.formw = "update"
@@ -329,6 +340,7 @@ Partial Public Class Main
                 If silent = False Then
                     MsgBox(errormsg, MsgBoxStyle.Critical)
                 End If
+                Invoke(Sub() Button10.Enabled = True)
                 Exit Sub
             End If
             If Not Application.ProductVersion = isversion Then
@@ -344,6 +356,7 @@ Partial Public Class Main
                     End If
                 End Try
                 newversioncheck = False
+                Invoke(Sub() Updatefrm.Show())
             End If
             Try
                 Dim vendorcheck As New WebClient
@@ -390,6 +403,7 @@ Partial Public Class Main
             If silent = False Then
                 MsgBox(checkint, MsgBoxStyle.Critical)
             End If
+            Invoke(Sub() Button10.Enabled = True)
         End Try
     End Sub
 
@@ -423,4 +437,203 @@ Partial Public Class Main
         End If
     End Sub
 #End Region
+
+    ''' <summary>
+    ''' Reads the main| section of language\<lang>.lng as alert1 and Updatefrm read theirs: each key
+    ''' sets the string of that name, or the Text of the control of that name.
+    ''' </summary>
+    Private Sub load_lng()
+        If Not File.Exists(Application.StartupPath & "\language\" & My.Settings.lang & ".lng") Then
+            Exit Sub
+        End If
+        Dim section As Boolean = False
+        For Each file_line As String In File.ReadAllText(Application.StartupPath & "\language\" & My.Settings.lang & ".lng").Split(vbLf)
+            file_line = file_line.Trim.Replace("/n", vbCrLf)
+            If file_line.Length = 0 Then Continue For
+            If file_line.ToLower = "main|" Then
+                section = True
+            ElseIf section Then
+                If file_line = "||" Then Exit For
+                Dim settings() As String = file_line.Split("=")
+                If settings.Length < 2 Then Continue For
+                Select Case settings(0)
+                    Case "accessdenied" : accessdenied = settings(1)
+                    Case "allowd" : allowd = settings(1)
+                    Case "blockd" : blockd = settings(1)
+                    Case "alreadychecking" : alreadychecking = settings(1)
+                    Case "btnlic" : btnlic = settings(1)
+                    Case "btnpro" : btnpro = settings(1)
+                    Case "checkint" : checkint = settings(1)
+                    Case "errormsg" : errormsg = settings(1)
+                    Case "freev" : freev = settings(1)
+                    Case "prov" : prov = settings(1)
+                    Case "giveaway" : giveaway = settings(1)
+                    Case "newversion" : newversion = settings(1)
+                    Case "nsecure" : nsecure = settings(1)
+                    Case "secure" : secure = settings(1)
+                    Case "rulesuccess" : rulesuccess = settings(1)
+                    Case "sure" : sure = settings(1)
+                    Case "updated" : updated = settings(1)
+                    Case "updcancel" : updcancel = settings(1)
+                    Case "wasblocked" : wasblocked = settings(1)
+                    Case "ransomwarn" : ransomwarn = settings(1)
+                    Case "disabledd" : disabledd = settings(1)
+                    Case "enabledd" : enabledd = settings(1)
+                    Case "highf" : highf = settings(1)
+                    Case "lowf" : lowf = settings(1)
+                    Case "paranoidm" : paranoidm = settings(1)
+                    Case "safem" : safem = settings(1)
+                    Case "normalm" : normalm = settings(1)
+                    Case "networkterminate" : networkterminate = settings(1)
+                    Case "needpro" : needpro = settings(1)
+                    Case Else
+                        For Each c As Control In Controls.Find(settings(0), True)
+                            c.Text = settings(1)
+                        Next
+                End Select
+            End If
+        Next
+        ' The combos hold the translated texts; their handlers store the fixed values again below.
+        Dim memoryagg As String = My.Settings.memoryagg, automodeagg As String = My.Settings.automodeagg
+        ComboBox2.Items.Clear()
+        ComboBox2.Items.AddRange(New Object() {highf, lowf})
+        ComboBox3.Items.Clear()
+        ComboBox3.Items.AddRange(New Object() {paranoidm, safem, normalm})
+        My.Settings.memoryagg = memoryagg
+        My.Settings.automodeagg = automodeagg
+        If Not loadsett Then
+            loadingsettings()
+            checkstatus()
+        End If
+    End Sub
+
+    Private Function isenabledd() As Boolean
+        Return alert1.isenabledd()
+    End Function
+
+    Private Function getfille(ByVal pid As Integer) As Boolean
+        Try
+            aa1 = Process.GetProcessById(pid).MainModule.FileName
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    Friend Sub addrule(ByVal path As String)
+        Try
+            Shell("netsh advfirewall firewall add rule name=""PriroVex " + path + """ dir=out action=block program=""" + path + """ enable=yes", AppWinStyle.Hide)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+        tempblock.Add(path)
+    End Sub
+
+    Private Sub removerule(ByVal path As String)
+        Try
+            Shell("netsh advfirewall firewall delete rule name=""PriroVex " + path + """", AppWinStyle.Hide)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+        tempblock.Remove(path)
+    End Sub
+
+    Private Sub logstxt()
+        ListView2.Items.Clear()
+        Try
+            For Each data As String In File.ReadAllLines(Application.StartupPath & "\logs\logs.txt")
+                Dim separatordata As String() = data.Split(New Char() {","c})
+                ListView2.Items.Add(separatordata(0)).SubItems.Add(separatordata(1))
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub startdownloads()
+        If vendorupdatec = False Then
+            vendordownlaod = New WebClient
+            vendordownlaod.DownloadFileAsync(New Uri("http://cloud.vendor-site.example/database/malvendor.db"), Application.StartupPath + "\malvendor2.db")
+        End If
+        If compupdatec = False Then
+            compdownlaod = New WebClient
+            compdownlaod.DownloadFileAsync(New Uri("http://cloud.vendor-site.example/database/complist.db"), Application.StartupPath + "\complist2.db")
+        End If
+        Timer1.Start()
+    End Sub
+
+    ' The update area: Label23 shows the last check, grey while checking, orange while a
+    ' database downloads and green when all is current.
+    Private Sub label15again()
+        Label23.ForeColor = Color.Gray
+        Label23.Text = My.Settings.lu
+    End Sub
+
+    Private Sub label1again()
+        Label23.ForeColor = Color.FromArgb(28, 147, 64)
+        Label23.Text = My.Settings.lu
+        Button10.Enabled = True
+    End Sub
+
+    Private Sub colorscanhistory()
+        Label23.ForeColor = Color.Orange
+        Label23.Text = My.Settings.lu
+    End Sub
+
+    Private Sub colorcomphistory()
+        colorscanhistory()
+    End Sub
+
+    ''' <summary>
+    ''' On a new install or upgrade the stored database versions go back to "0", so the next
+    ''' update check downloads both databases.
+    ''' </summary>
+    Private Sub preprtp()
+        My.Settings.malvendor = "0"
+        My.Settings.complist = "0"
+    End Sub
+
+    ''' <summary>
+    ''' The memory watcher: every 5 seconds each running program that is not trusted is checked
+    ''' by its file name against malvendor and by its signature. Malware is killed and moved into
+    ''' the vault.
+    ''' </summary>
+    Private Sub rtp()
+        Do
+            If My.Settings.memoryw And loadedupd Then
+                For Each p As Process In Process.GetProcesses
+                    Try
+                        Dim fpath As String = p.MainModule.FileName
+                        If safelist.Contains(fpath) Then Continue For
+                        Dim fname As String = getfilenameonly(fpath)
+                        If Not malvendor.Contains(fname) Then Continue For
+                        If My.Settings.memoryagg = "Safe mode" And complist.Contains(fname) Then Continue For
+                        If Not My.Settings.memoryagg = "Paranoid mode" And checkfile(fpath) Then Continue For
+                        p.Kill()
+                        p.WaitForExit(3000)
+                        File.Move(fpath, Application.StartupPath & "\vault\" & fname)
+                        File.AppendAllText(Application.StartupPath & "\vault.pro", fpath & "," & Date.Now & vbCrLf)
+                        If My.Settings.plogs Then
+                            File.AppendAllText(Application.StartupPath & "\logs\logs.txt", fname & " " & wasblocked & "," & Date.Now & vbCrLf)
+                        End If
+                    Catch ex As Exception
+                    End Try
+                Next
+            End If
+            Threading.Thread.Sleep(5000)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Ransomware protection: the decoy document in Documents is changed, renamed or deleted.
+    ''' </summary>
+    Private Sub FileSystemWatcher1_Changed(ByVal sender As Object, ByVal e As FileSystemEventArgs) Handles FileSystemWatcher1.Changed, FileSystemWatcher1.Deleted, FileSystemWatcher1.Renamed
+        Dim name As String = e.Name
+        If TypeOf e Is RenamedEventArgs Then name = CType(e, RenamedEventArgs).OldName
+        If Not name.ToLower = "xvirusfar.doc" Then Exit Sub
+        Try
+            File.AppendAllText(Application.StartupPath & "\logs\logs.txt", name & " " & ransomwarn & "," & Date.Now & vbCrLf)
+        Catch ex As Exception
+        End Try
+        MsgBox(e.FullPath & vbCrLf & ransomwarn, MsgBoxStyle.Exclamation, Me.Text)
+    End Sub
 End Class

@@ -25,7 +25,7 @@ Public Class alert1
             Me.Close()
         End If
     End Sub
-    Function isenabledd()
+    Shared Function isenabledd()
 
         Dim profile1 As String = My.Computer.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Services\SharedAccess\Parameters\FirewallPolicy\StandardProfile").GetValue("EnableFirewall")
         Dim profile0 As String = My.Computer.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Services\SharedAccess\Parameters\FirewallPolicy\PublicProfile").GetValue("EnableFirewall")

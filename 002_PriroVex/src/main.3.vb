@@ -56,7 +56,7 @@ Partial Public Class Main
     ''' <summary>
     ''' The stored flag always mirrors the box state and is saved at once.
     ''' </summary>
-    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         If CheckBox2.Checked = True Then
             My.Settings.logs = True
         Else
@@ -65,7 +65,7 @@ Partial Public Class Main
         My.Settings.Save()
     End Sub
 
-    Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox5.CheckedChanged
         If CheckBox5.Checked = True Then
             My.Settings.automode = True
         Else
@@ -77,7 +77,7 @@ Partial Public Class Main
     ''' Any text other than highf is stored as "Low". The stored value is a fixed string,
     ''' independent of the displayed text.
     ''' </summary>
-    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
         If ComboBox2.Text = highf Then
             My.Settings.automodeagg = "High"
             My.Settings.Save()
@@ -224,7 +224,7 @@ Partial Public Class Main
     ''' Tab selection shows the chosen tab label in gray and all others in white, then brings that
     ''' tab's panel to the front.
     ''' </summary>
-    Private Sub Panel11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel11.Click
         Label4.ForeColor = Color.White
         Label5.ForeColor = Color.White
         Label6.ForeColor = Color.White
@@ -237,13 +237,13 @@ Partial Public Class Main
     ''' Hover darkens the tab to 25,25,25, and leaving restores 45,45,45. The label handlers below
     ''' set the same panel, so both pairs must keep matching colors.
     ''' </summary>
-    Private Sub Panel11_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel11_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel11.MouseEnter
         Panel11.BackColor = Color.FromArgb(25, 25, 25)
     End Sub
-    Private Sub Panel11_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel11_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel11.MouseLeave
         Panel11.BackColor = Color.FromArgb(45, 45, 45)
     End Sub
-    Private Sub Label11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label11.Click
         Label4.ForeColor = Color.White
         Label5.ForeColor = Color.White
         Label6.ForeColor = Color.White
@@ -254,11 +254,11 @@ Partial Public Class Main
         Label30.Text = Application.ProductVersion
         Panel16.BringToFront()
     End Sub
-    Private Sub Label11_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label11_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label11.MouseEnter
         Panel11.BackColor = Color.FromArgb(25, 25, 25)
     End Sub
 
-    Private Sub Label11_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label11_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label11.MouseLeave
         Panel11.BackColor = Color.FromArgb(45, 45, 45)
     End Sub
 
@@ -266,7 +266,7 @@ Partial Public Class Main
     ''' Rebuilds the rules view from rules.db, not from the in-memory lists. Each line is path,tag,
     ''' and any tag other than ruleblock is shown as allowed.
     ''' </summary>
-    Private Sub Panel9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel9.Click
         Label4.ForeColor = Color.White
         Label5.ForeColor = Color.White
         Label6.ForeColor = Color.White
@@ -289,13 +289,13 @@ Partial Public Class Main
         file.Close()
         Panel15.BringToFront()
     End Sub
-    Private Sub Panel9_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel9_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel9.MouseEnter
         Panel9.BackColor = Color.FromArgb(25, 25, 25)
     End Sub
-    Private Sub Panel9_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel9_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel9.MouseLeave
         Panel9.BackColor = Color.FromArgb(45, 45, 45)
     End Sub
-    Private Sub Label8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label8.Click
         Label4.ForeColor = Color.White
         Label5.ForeColor = Color.White
         Label6.ForeColor = Color.White
@@ -318,17 +318,17 @@ Partial Public Class Main
         file.Close()
         Panel15.BringToFront()
     End Sub
-    Private Sub Label8_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label8_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label8.MouseEnter
         Panel9.BackColor = Color.FromArgb(25, 25, 25)
     End Sub
-    Private Sub Label8_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label8_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label8.MouseLeave
         Panel9.BackColor = Color.FromArgb(45, 45, 45)
     End Sub
     ''' <summary>
     ''' Each log line is read as first,second. Only the first two comma fields are shown, and read
     ''' errors are reported with the exception text.
     ''' </summary>
-    Private Sub Panel7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel7.Click
         Label4.ForeColor = Color.White
         Label5.ForeColor = Color.White
         Label6.ForeColor = Color.Gray
@@ -351,14 +351,14 @@ Partial Public Class Main
         End Try
         Panel13.BringToFront()
     End Sub
-    Private Sub Panel7_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel7_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel7.MouseEnter
         Panel7.BackColor = Color.FromArgb(25, 25, 25)
     End Sub
-    Private Sub Panel7_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel7_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel7.MouseLeave
         Panel7.BackColor = Color.FromArgb(45, 45, 45)
 
     End Sub
-    Private Sub Label6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label6.Click
         Label4.ForeColor = Color.White
         Label5.ForeColor = Color.White
         Label6.ForeColor = Color.Gray
@@ -381,13 +381,13 @@ Partial Public Class Main
         End Try
         Panel13.BringToFront()
     End Sub
-    Private Sub Label6_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label6_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label6.MouseEnter
         Panel7.BackColor = Color.FromArgb(25, 25, 25)
     End Sub
-    Private Sub Label6_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label6_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label6.MouseLeave
         Panel7.BackColor = Color.FromArgb(45, 45, 45)
     End Sub
-    Private Sub Panel5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel5.Click
         Label4.ForeColor = Color.White
         Label5.ForeColor = Color.Gray
         Label6.ForeColor = Color.White
@@ -396,13 +396,13 @@ Partial Public Class Main
         Label11.ForeColor = Color.White
         Panel12.BringToFront()
     End Sub
-    Private Sub Panel5_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel5_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel5.MouseEnter
         Panel5.BackColor = Color.FromArgb(25, 25, 25)
     End Sub
-    Private Sub Panel5_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel5_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel5.MouseLeave
         Panel5.BackColor = Color.FromArgb(45, 45, 45)
     End Sub
-    Private Sub Label5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label5.Click
         Label4.ForeColor = Color.White
         Label5.ForeColor = Color.Gray
         Label6.ForeColor = Color.White
@@ -412,14 +412,14 @@ Partial Public Class Main
         Panel12.BringToFront()
     End Sub
 
-    Private Sub Label5_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label5_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label5.MouseEnter
         Panel5.BackColor = Color.FromArgb(25, 25, 25)
     End Sub
 
-    Private Sub Label5_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label5_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label5.MouseLeave
         Panel5.BackColor = Color.FromArgb(45, 45, 45)
     End Sub
-    Private Sub Panel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel2.Click
         Label4.ForeColor = Color.Gray
         Label5.ForeColor = Color.White
         Label6.ForeColor = Color.White
@@ -428,14 +428,14 @@ Partial Public Class Main
         Label11.ForeColor = Color.White
         Panel8.BringToFront()
     End Sub
-    Private Sub Panel2_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel2_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel2.MouseEnter
         Panel2.BackColor = Color.FromArgb(25, 25, 25)
     End Sub
 
-    Private Sub Panel2_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel2_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel2.MouseLeave
         Panel2.BackColor = Color.FromArgb(45, 45, 45)
     End Sub
-    Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.Click
         Label4.ForeColor = Color.Gray
         Label5.ForeColor = Color.White
         Label6.ForeColor = Color.White
@@ -444,14 +444,14 @@ Partial Public Class Main
         Label11.ForeColor = Color.White
         Panel8.BringToFront()
     End Sub
-    Private Sub Label4_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label4_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.MouseEnter
         Panel2.BackColor = Color.FromArgb(25, 25, 25)
     End Sub
 
-    Private Sub Label4_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label4_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.MouseLeave
         Panel2.BackColor = Color.FromArgb(45, 45, 45)
     End Sub
-    Private Sub Panel14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel14.Click
         Label4.ForeColor = Color.White
         Label5.ForeColor = Color.White
         Label6.ForeColor = Color.White
@@ -461,14 +461,14 @@ Partial Public Class Main
         Panel6.BringToFront()
     End Sub
 
-    Private Sub Panel14_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel14_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel14.MouseEnter
         Panel14.BackColor = Color.FromArgb(25, 25, 25)
     End Sub
 
-    Private Sub Panel14_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel14_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel14.MouseLeave
         Panel14.BackColor = Color.FromArgb(45, 45, 45)
     End Sub
-    Private Sub Label7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label7.Click
         Label4.ForeColor = Color.White
         Label5.ForeColor = Color.White
         Label6.ForeColor = Color.White
@@ -478,11 +478,11 @@ Partial Public Class Main
         Panel6.BringToFront()
     End Sub
 
-    Private Sub Label7_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label7_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label7.MouseEnter
         Panel14.BackColor = Color.FromArgb(25, 25, 25)
     End Sub
 
-    Private Sub Label7_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label7_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label7.MouseLeave
         Panel14.BackColor = Color.FromArgb(45, 45, 45)
     End Sub
     ''' <summary>

@@ -1,0 +1,78 @@
+Public Class pass
+    Inherits Form
+    Private WithEvents FormMenu As Panel, Button3 As Button, Button1 As Button
+    Private Label1, Label2, Label3 As Label, TextBox1, TextBox2 As TextBox
+    Private cb(3) As CheckBox
+    Private drag As Boolean, mousex, mousey As Integer
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub InitializeComponent()
+        ClientSize = New Size(380, 330)
+        BackColor = Color.FromArgb(41, 41, 41)
+        ForeColor = Color.WhiteSmoke
+        Font = New Font("Segoe UI", 11.25!)
+        FormBorderStyle = FormBorderStyle.None
+        StartPosition = FormStartPosition.CenterScreen
+        Text = "Set password"
+        FormMenu = New Panel With {.BackColor = Color.FromArgb(37, 37, 37), .Dock = DockStyle.Top, .Height = 44}
+        Label1 = New Label With {.Text = "PriroVex", .AutoSize = True, .Location = New Point(12, 9), .Font = New Font("Segoe UI Semibold", 14.25!, FontStyle.Bold)}
+        Button3 = New Button With {.Text = "r", .FlatStyle = FlatStyle.Flat, .Font = New Font("Webdings", 11.25!, FontStyle.Regular, GraphicsUnit.Point, 2), .Bounds = New Rectangle(336, 4, 41, 37)}
+        Button3.FlatAppearance.BorderSize = 0
+        FormMenu.Controls.AddRange({Label1, Button3})
+        ShowInTaskbar = False
+        Label2 = New Label With {.Text = "Password:", .AutoSize = True, .Location = New Point(12, 56)}
+        Label3 = New Label With {.Text = "Repeat password:", .AutoSize = True, .Location = New Point(12, 116)}
+        TextBox1 = New TextBox With {.PasswordChar = "*"c, .Bounds = New Rectangle(12, 82, 356, 28), .BackColor = Color.FromArgb(37, 37, 37), .ForeColor = Color.WhiteSmoke}
+        TextBox2 = New TextBox With {.PasswordChar = "*"c, .Bounds = New Rectangle(12, 142, 356, 28), .BackColor = Color.FromArgb(37, 37, 37), .ForeColor = Color.WhiteSmoke}
+        Dim caps() As String = {"Protect network monitor", "Protect settings", "Protect update", "Protect licence"}
+        For i = 0 To 3
+            cb(i) = New CheckBox With {.Text = caps(i), .AutoSize = True, .Location = New Point(12, 180 + i * 28)}
+        Next
+        Button1 = New Button With {.Text = "OK", .FlatStyle = FlatStyle.Flat, .Bounds = New Rectangle(268, 286, 100, 34)}
+        Controls.AddRange({Label2, TextBox1, Label3, TextBox2, cb(0), cb(1), cb(2), cb(3), Button1, FormMenu})
+        AcceptButton = Button1
+    End Sub
+
+    Private Sub pass_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Not Visible Then Exit Sub
+        TextBox1.Clear() : TextBox2.Clear() : TextBox1.Focus()
+        cb(0).Checked = My.Settings.protectmonitor
+        cb(1).Checked = My.Settings.protectsett
+        cb(2).Checked = My.Settings.protectupd
+        cb(3).Checked = My.Settings.protectlicense
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        If TextBox1.Text = "" Then
+            MsgBox("Please enter a password.", MsgBoxStyle.Exclamation) : Exit Sub
+        ElseIf TextBox1.Text <> TextBox2.Text Then
+            MsgBox("The two passwords do not match.", MsgBoxStyle.Exclamation) : Exit Sub
+        End If
+        With My.Settings
+            .password = TextBox1.Text
+            .protectmonitor = cb(0).Checked
+            .protectsett = cb(1).Checked
+            .protectupd = cb(2).Checked
+            .protectlicense = cb(3).Checked
+            .passwordset = True
+            .Save()
+        End With
+        Close()
+    End Sub
+
+    Private Sub FormMenu_MouseDown(sender As Object, e As MouseEventArgs) Handles FormMenu.MouseDown
+        drag = True : mousex = MousePosition.X - Left : mousey = MousePosition.Y - Top
+    End Sub
+    Private Sub FormMenu_MouseMove(sender As Object, e As MouseEventArgs) Handles FormMenu.MouseMove
+        If drag Then Location = New Point(MousePosition.X - mousex, MousePosition.Y - mousey)
+    End Sub
+    Private Sub FormMenu_MouseUp(sender As Object, e As MouseEventArgs) Handles FormMenu.MouseUp
+        drag = False
+    End Sub
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        Close()
+    End Sub
+End Class
