@@ -21,6 +21,8 @@ Partial Public Class Main
             If args(i) = "-boot" Then
                 Me.ShowInTaskbar = False
                 Me.Hide()
+                ' The main form is shown after Load, so it is hidden again once it is up.
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide))
             End If
         Next
 
