@@ -1,0 +1,213 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+<CollectionDefinition("app")>
+Public Class AppCollection
+    Implements ICollectionFixture(Of AppCollection), IDisposable
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Quit()
+    End Sub
+End Class
+
+''' <summary>
+''' Starts PriroVex as the program does (Main's default instance run by Application.Run on a UI
+''' thread of its own) with the host stand-ins from stubs/, once for all tests, and lets the
+''' tests act on it as a user does.
+''' </summary>
+Friend Module App
+    Public ReadOnly Root As String = FindRoot(AppDomain.CurrentDomain.BaseDirectory)
+    Public ReadOnly Dir As String = Application.StartupPath
+    Public ReadOnly Temp As String = Path.Combine(Path.GetTempPath(), "prirovex-tests")
+    Public ReadOnly Www As String = Path.Combine(Temp, "www")
+    Public Port As Integer
+    Private form As PriroVex.Main
+    Private server As Process
+    Private ReadOnly progs As New List(Of Process)
+
+    Private Function FindRoot(ByVal d As String) As String
+        Do Until File.Exists(Path.Combine(d, "PriroVex.sln"))
+            d = Path.GetDirectoryName(d.TrimEnd("/"c))
+        Loop
+        Return d
+    End Function
+
+    Friend ReadOnly Property Settings As PriroVex.My.MySettings
+        Get
+            Return PriroVex.My.MySettings.Default
+        End Get
+    End Property
+
+    Friend ReadOnly Property Win As PriroVex.Main
+        Get
+            SyncLock progs
+                If form Is Nothing Then Start()
+            End SyncLock
+            Return form
+        End Get
+    End Property
+
+    Private Sub Start()
+        If Directory.Exists(Temp) Then Directory.Delete(Temp, True)
+        Directory.CreateDirectory(Path.Combine(Temp, "state"))
+        For Each f In {"rules.db", "vault.pro", "malvendor.db", "complist.db", "logs", "vault"}
+            If File.Exists(Path.Combine(Dir, f)) Then File.Delete(Path.Combine(Dir, f))
+            If Directory.Exists(Path.Combine(Dir, f)) Then Directory.Delete(Path.Combine(Dir, f), True)
+        Next
+        For Each f In Directory.GetFiles(Path.Combine(Root, "stubs", "www"), "*", SearchOption.AllDirectories)
+            Dim copy As String = Www & f.Substring(Path.Combine(Root, "stubs", "www").Length)
+            Directory.CreateDirectory(Path.GetDirectoryName(copy))
+            File.Copy(f, copy)
+        Next
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start() : Port = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
+        Environment.SetEnvironmentVariable("PATH", Path.Combine(Root, "stubs", "bin") & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(Root, "stubs", "registry"))
+        Environment.SetEnvironmentVariable("PRIROVEX_STUB_STATE", Path.Combine(Temp, "state"))
+        Environment.SetEnvironmentVariable("PRIROVEX_STUB_PORT", CStr(Port))
+        Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & Port)
+        StartServer()
+        ' The programs running now are trusted, so that only the tests' own programs reach the firewall.
+        Dim trusted As New List(Of String)
+        For Each p In Process.GetProcesses()
+            Try : trusted.Add(p.MainModule.FileName & ",allow") : Catch : End Try
+        Next
+        File.WriteAllLines(Path.Combine(Dir, "rules.db"), trusted.Distinct())
+        ' A new install, free version, with the settings' defaults.
+        Settings.Reset()
+        Settings.startup = False
+        Settings.update = False
+        Settings.Save()
+        Dim ready As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                form = PriroVex.My.MyProject.Forms.Main
+                                AddHandler form.Shown, Sub() ready.Set()
+                                Application.Run(form)
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        ready.WaitOne(60000)
+    End Sub
+
+    ''' <summary>After the last test: the program exits as from its tray menu, and the hosts stop.</summary>
+    Public Sub Quit()
+        If form Is Nothing Then Return
+        form.Invoke(Sub() Application.Exit())
+        StopServer()
+        For Each p In progs
+            Try : p.Kill() : Catch : End Try
+        Next
+    End Sub
+
+    Public Sub StartServer()
+        server = Process.Start(New ProcessStartInfo("python3", """" & Path.Combine(Root, "stubs", "server.py") & """ """ & Www & """") With {.UseShellExecute = False, .RedirectStandardError = True})
+        server.BeginErrorReadLine()
+        WaitFor(Function()
+                    Try
+                        Using c As New TcpClient("127.0.0.1", Port)
+                        End Using
+                        Return True
+                    Catch
+                        Return False
+                    End Try
+                End Function, 10)
+    End Sub
+
+    Public Sub StopServer()
+        Try
+            server.Kill()
+            server.WaitForExit()
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>Waits until the condition holds, at most the given seconds.</summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
+        Dim until As Date = Date.Now.AddSeconds(seconds)
+        Do Until condition()
+            If Date.Now > until Then Return False
+            Thread.Sleep(200)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>Runs f on the UI thread and returns its result.</summary>
+    Public Function UI(Of T)(ByVal f As Func(Of T)) As T
+        Return CType(Win.Invoke(f), T)
+    End Function
+
+    ''' <summary>
+    ''' Does what a user does on the UI thread, answering each message box it shows with the
+    ''' given answer; returns the messages' texts.
+    ''' </summary>
+    Public Function Act(ByVal action As Action, Optional ByVal answer As DialogResult = DialogResult.OK) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim done As IAsyncResult = Win.BeginInvoke(action)
+        Do Until done.IsCompleted
+            Dim box As Form = OpenForm("MessageBoxForm")
+            If box IsNot Nothing Then
+                texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                box.Invoke(Sub() box.DialogResult = answer)
+                WaitFor(Function() Not box.Visible, 5)
+            End If
+            Thread.Sleep(100)
+        Loop
+        Win.EndInvoke(done)
+        Return texts
+    End Function
+
+    ''' <summary>Clicks a control as the mouse does, also a panel or a label.</summary>
+    Public Sub Click(ByVal c As Control)
+        c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>An open window of the given class name, or Nothing.</summary>
+    Public Function OpenForm(ByVal typeName As String) As Form
+        Try
+            For Each f As Form In Application.OpenForms
+                If f.GetType().Name = typeName AndAlso f.Visible Then Return f
+            Next
+        Catch ex As InvalidOperationException
+        End Try
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Starts a program of the test's own: a copy of bash under the given name that holds a TCP
+    ''' connection to a listener of the test (or, without one, just waits).
+    ''' </summary>
+    Public Function Program(ByVal name As String, Optional ByVal connect As Boolean = True) As Process
+        Dim exe As String = Path.Combine(Temp, "programs", Guid.NewGuid().ToString("N").Substring(0, 8), name)
+        Directory.CreateDirectory(Path.GetDirectoryName(exe))
+        File.Copy("/bin/bash", exe)
+        Shell("chmod +x """ & exe & """", AppWinStyle.Hide, True)
+        Dim script As String = "read -t 120"
+        If connect Then
+            Dim l As New TcpListener(IPAddress.Loopback, 0)
+            l.Start()
+            script = "exec 3<>/dev/tcp/127.0.0.1/" & CType(l.LocalEndpoint, IPEndPoint).Port & "; read -u 3 -t 120"
+        End If
+        Dim p As Process = Process.Start(New ProcessStartInfo(exe, "-c '" & script & "'") With {.UseShellExecute = False, .RedirectStandardInput = True})
+        progs.Add(p)
+        Return p
+    End Function
+
+    Public Function ProgramPath(ByVal p As Process) As String
+        Return p.MainModule.FileName
+    End Function
+
+    Public Function StateFile(ByVal name As String) As String
+        Dim f As String = Path.Combine(Temp, "state", name)
+        Return If(File.Exists(f), File.ReadAllText(f), "")
+    End Function
+
+    Public Function DirFile(ByVal name As String) As String
+        Dim f As String = Path.Combine(Dir, name)
+        Return If(File.Exists(f), File.ReadAllText(f), "")
+    End Function
+End Module
