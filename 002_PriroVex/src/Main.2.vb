@@ -208,7 +208,8 @@ Partial Public Class Main
             Else
                 Thread.Sleep(6000)
             End If
-        Loop
+            ' The loop ends with the window, so that the program can exit.
+        Loop Until IsDisposed
     End Sub
     Private Sub UpdateListToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UpdateListToolStripMenuItem.Click
         listfire()

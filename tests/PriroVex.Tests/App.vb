@@ -79,8 +79,15 @@ Friend Module App
         File.WriteAllLines(Path.Combine(Dir, "rules.db"), trusted.Distinct())
         ' A new install, free version, with the settings' defaults.
         Settings.Reset()
+        For Each p As System.Configuration.SettingsProperty In Settings.Properties
+            Settings(p.Name) = p.PropertyType.GetMethod("Parse", {GetType(String)})?.Invoke(Nothing, {p.DefaultValue})
+            If p.PropertyType Is GetType(String) Then Settings(p.Name) = p.DefaultValue
+        Next
         Settings.startup = False
         Settings.update = False
+        Settings.malvendor = "7"
+        ' A second language, made for the tests.
+        File.WriteAllText(Path.Combine(Dir, "language", "Testlang.lng"), File.ReadAllText(Path.Combine(Dir, "language", "English.lng")).Replace("secure=Protected", "secure=Geschuetzt").Replace("enabledd=Enabled", "enabledd=An").Replace("Label9=Status", "Label9=Zustand").Replace("label3=A program was blocked!", "label3=Programm blockiert!"))
         Settings.Save()
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
@@ -136,6 +143,11 @@ Friend Module App
         Return True
     End Function
 
+    ''' <summary>Runs a on the UI thread.</summary>
+    Public Sub UI(ByVal a As Action)
+        Win.Invoke(a)
+    End Sub
+
     ''' <summary>Runs f on the UI thread and returns its result.</summary>
     Public Function UI(Of T)(ByVal f As Func(Of T)) As T
         Return CType(Win.Invoke(f), T)
@@ -149,12 +161,7 @@ Friend Module App
         Dim texts As New List(Of String)
         Dim done As IAsyncResult = Win.BeginInvoke(action)
         Do Until done.IsCompleted
-            Dim box As Form = OpenForm("MessageBoxForm")
-            If box IsNot Nothing Then
-                texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
-                box.Invoke(Sub() box.DialogResult = answer)
-                WaitFor(Function() Not box.Visible, 5)
-            End If
+            If OpenForm("MessageBoxForm") IsNot Nothing Then texts.Add(WaitMessage(1, answer))
             Thread.Sleep(100)
         Loop
         Win.EndInvoke(done)
@@ -167,25 +174,27 @@ Friend Module App
     End Sub
 
     ''' <summary>An open window of the given class name, or Nothing.</summary>
-    Public Function OpenForm(ByVal typeName As String) As Form
+    Public Function OpenForm(ByVal typeName As String, Optional ByVal where As Func(Of Form, Boolean) = Nothing) As Form
         Try
             For Each f As Form In Application.OpenForms
-                If f.GetType().Name = typeName AndAlso f.Visible Then Return f
+                If f.GetType().Name = typeName AndAlso f.Visible AndAlso (where Is Nothing OrElse where(f)) Then Return f
             Next
         Catch ex As InvalidOperationException
         End Try
         Return Nothing
     End Function
 
-    ''' <summary>
-    ''' Starts a program of the test's own: a copy of bash under the given name that holds a TCP
-    ''' connection to a listener of the test (or, without one, just waits).
-    ''' </summary>
-    Public Function Program(ByVal name As String, Optional ByVal connect As Boolean = True) As Process
+    ''' <summary>A program of the test's own: a copy of bash under the given name, in a folder of its own.</summary>
+    Public Function NewProgram(ByVal name As String) As String
         Dim exe As String = Path.Combine(Temp, "programs", Guid.NewGuid().ToString("N").Substring(0, 8), name)
         Directory.CreateDirectory(Path.GetDirectoryName(exe))
         File.Copy("/bin/bash", exe)
         Shell("chmod +x """ & exe & """", AppWinStyle.Hide, True)
+        Return exe
+    End Function
+
+    ''' <summary>Runs such a program, holding a TCP connection to a listener of the test's, or else just waiting.</summary>
+    Public Function RunProgram(ByVal exe As String, Optional ByVal connect As Boolean = True) As Process
         Dim script As String = "read -t 120"
         If connect Then
             Dim l As New TcpListener(IPAddress.Loopback, 0)
@@ -197,9 +206,44 @@ Friend Module App
         Return p
     End Function
 
-    Public Function ProgramPath(ByVal p As Process) As String
-        Return p.MainModule.FileName
+    ''' <summary>Waits for an open window of the given class.</summary>
+    Public Function WaitForm(ByVal typeName As String, Optional ByVal seconds As Integer = 20, Optional ByVal where As Func(Of Form, Boolean) = Nothing) As Form
+        Dim found As Form = Nothing
+        WaitFor(Function()
+                    found = OpenForm(typeName, where)
+                    Return found IsNot Nothing
+                End Function, seconds)
+        Return found
     End Function
+
+    ''' <summary>Waits for a message box shown by any thread, closes it with the answer and returns its text.</summary>
+    Public Function WaitMessage(Optional ByVal seconds As Integer = 20, Optional ByVal answer As DialogResult = DialogResult.OK) As String
+        Dim box As Form = WaitForm("MessageBoxForm", seconds)
+        If box Is Nothing Then Return Nothing
+        Dim text As String = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
+        box.Invoke(Sub() box.DialogResult = answer)
+        WaitFor(Function() Not box.Visible, 5)
+        Return text
+    End Function
+
+    ''' <summary>Closes a window as its close button does.</summary>
+    Public Sub CloseForm(ByVal f As Form)
+        If f IsNot Nothing Then f.Invoke(Sub() f.Close())
+    End Sub
+
+    ''' <summary>Clicks the button with the given text in a window.</summary>
+    Public Sub ClickButton(ByVal f As Form, ByVal text As String)
+        f.Invoke(Sub()
+                     For Each b In f.Controls.OfType(Of Button)()
+                         If b.Text = text Then b.PerformClick()
+                     Next
+                 End Sub)
+    End Sub
+
+    ''' <summary>Runs a private step of Main's that no control starts.</summary>
+    Public Sub CallMain(ByVal name As String)
+        UI(Function() GetType(PriroVex.Main).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Win, Nothing))
+    End Sub
 
     Public Function StateFile(ByVal name As String) As String
         Dim f As String = Path.Combine(Temp, "state", name)

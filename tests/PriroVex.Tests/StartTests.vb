@@ -13,5 +13,19 @@ Public Class StartTests
         Assert.Equal("Free version", UI(Function() w.Label20.Text))
         Assert.Equal("Enabled", UI(Function() w.Label3.Text))
         Assert.True(UI(Function() w.NotifyIcon1.Visible AndAlso w.NotifyIcon1.ContextMenuStrip Is w.ContextMenuStrip1))
+        ' A new install sets the stored database versions back, so the next check downloads them.
+        Assert.Equal("0", Settings.malvendor)
+    End Sub
+
+    <Fact>
+    Public Sub CloseButtonHidesAndTrayCloseAsks()
+        Dim w = Win
+        UI(Sub() w.Button1.PerformClick())
+        Assert.False(UI(Function() w.Visible))
+        UI(Sub() w.ToolStripMenuItem1.PerformClick())
+        Assert.True(UI(Function() w.Visible))
+        Dim asked = Act(Sub() w.CloseToolStripMenuItem.PerformClick(), DialogResult.No)
+        Assert.Equal({"Do you really want to close PriroVex?"}, asked)
+        Assert.True(UI(Function() w.Visible))
     End Sub
 End Class
