@@ -28,6 +28,7 @@ Friend Module App
     Private form As PriroVex.Main
     Private server As Process
     Private ReadOnly progs As New List(Of Process)
+    Private ReadOnly listeners As New List(Of TcpListener)
 
     Private Function FindRoot(ByVal d As String) As String
         Do Until File.Exists(Path.Combine(d, "PriroVex.sln"))
@@ -54,7 +55,7 @@ Friend Module App
     Private Sub Start()
         If Directory.Exists(Temp) Then Directory.Delete(Temp, True)
         Directory.CreateDirectory(Path.Combine(Temp, "state"))
-        For Each f In {"rules.db", "vault.pro", "malvendor.db", "complist.db", "logs", "vault"}
+        For Each f In {"rules.db", "vault.pro", "malvendor.db", "complist.db", "logs", "vault", "updater.log", "Telvevik Firewall Updater.exe"}
             If File.Exists(Path.Combine(Dir, f)) Then File.Delete(Path.Combine(Dir, f))
             If Directory.Exists(Path.Combine(Dir, f)) Then Directory.Delete(Path.Combine(Dir, f), True)
         Next
@@ -63,13 +64,12 @@ Friend Module App
             Directory.CreateDirectory(Path.GetDirectoryName(copy))
             File.Copy(f, copy)
         Next
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start() : Port = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
+        ' The server has the version that the running program reports.
+        File.WriteAllText(Path.Combine(Www, "vendor-site.example", "download", "fv.txt"), Application.ProductVersion)
+        Port = CInt(Environment.GetEnvironmentVariable("PRIROVEX_STUB_PORT"))
         Environment.SetEnvironmentVariable("PATH", Path.Combine(Root, "stubs", "bin") & ":" & Environment.GetEnvironmentVariable("PATH"))
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(Root, "stubs", "registry"))
         Environment.SetEnvironmentVariable("PRIROVEX_STUB_STATE", Path.Combine(Temp, "state"))
-        Environment.SetEnvironmentVariable("PRIROVEX_STUB_PORT", CStr(Port))
-        Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & Port)
         StartServer()
         ' The programs running now are trusted, so that only the tests' own programs reach the firewall.
         Dim trusted As New List(Of String)
@@ -169,7 +169,7 @@ Friend Module App
     End Function
 
     ''' <summary>Clicks a control as the mouse does, also a panel or a label.</summary>
-    Public Sub Click(ByVal c As Control)
+    Public Sub Click(ByVal c As Object)
         c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
@@ -199,6 +199,7 @@ Friend Module App
         If connect Then
             Dim l As New TcpListener(IPAddress.Loopback, 0)
             l.Start()
+            listeners.Add(l)
             script = "exec 3<>/dev/tcp/127.0.0.1/" & CType(l.LocalEndpoint, IPEndPoint).Port & "; read -u 3 -t 120"
         End If
         Dim p As Process = Process.Start(New ProcessStartInfo(exe, "-c '" & script & "'") With {.UseShellExecute = False, .RedirectStandardInput = True})
@@ -228,14 +229,18 @@ Friend Module App
 
     ''' <summary>Closes a window as its close button does.</summary>
     Public Sub CloseForm(ByVal f As Form)
-        If f IsNot Nothing Then f.Invoke(Sub() f.Close())
+        For i = 1 To 5
+            If f Is Nothing OrElse f.IsDisposed OrElse Not f.Visible Then Return
+            f.Invoke(Sub() f.Close())
+            WaitFor(Function() f.IsDisposed OrElse Not f.Visible, 2)
+        Next
     End Sub
 
     ''' <summary>Clicks the button with the given text in a window.</summary>
     Public Sub ClickButton(ByVal f As Form, ByVal text As String)
         f.Invoke(Sub()
                      For Each b In f.Controls.OfType(Of Button)()
-                         If b.Text = text Then b.PerformClick()
+                         If b.Text = text Then Click(b)
                      Next
                  End Sub)
     End Sub

@@ -29,13 +29,13 @@ Public Class FirewallTests
             Dim a = Alert1For("blockme")
             Assert.NotNull(a)
             Assert.Equal(CStr(p.Id), UI(Function() CType(a, PriroVex.alert1).Label4.Text))
-            Assert.Contains("name=PriroVex " & exe & "|" & exe & "|out|block", StateFile("netsh_rules.txt"))
+            Assert.True(WaitFor(Function() StateFile("netsh_rules.txt").Contains("PriroVex " & exe & "|" & exe & "|out|block"), 5))
             Assert.True(WaitFor(Function() DirFile("logs/logs.txt").Contains("blockme was blocked,"), 5))
             ' The rule is added once: later polls find the path in tempblock.
             CloseForm(a)
             Assert.Null(Alert1For("blockme", 8))
         Finally
-            p.Kill()
+            Try : p.Kill() : Catch : End Try
         End Try
     End Sub
 
@@ -43,7 +43,6 @@ Public Class FirewallTests
     Public Sub UnknownProgramIsAskedAndBlockOrAllowIsStored()
         Mode(False, False)
         Dim blocked = RunProgram(NewProgram("askblock"))
-        Dim allowed = RunProgram(NewProgram("askallow"))
         Try
             Dim prompt = PromptFor("askblock")
             Assert.NotNull(prompt)
@@ -51,18 +50,21 @@ Public Class FirewallTests
             Assert.Equal(blocked.MainModule.FileName, exe)
             Assert.NotEqual("", UI(Function() prompt.Label5.Text))
             ClickButton(prompt, "Block")
-            Assert.Contains(exe & ",block", DirFile("rules.db"))
-            Assert.Contains(exe & "|out|block", StateFile("netsh_rules.txt"))
-
-            prompt = PromptFor("askallow")
+            Assert.True(WaitFor(Function() DirFile("rules.db").Contains(exe & ",block"), 5))
+            Assert.True(WaitFor(Function() StateFile("netsh_rules.txt").Contains(exe & "|out|block"), 5))
+        Finally
+            Try : blocked.Kill() : Catch : End Try
+        End Try
+        Dim allowed = RunProgram(NewProgram("askallow"))
+        Try
+            Dim prompt = PromptFor("askallow")
             Assert.NotNull(prompt)
-            exe = UI(Function() prompt.Label3.Text)
+            Dim exe = UI(Function() prompt.Label3.Text)
             ClickButton(prompt, "Allow")
-            Assert.Contains(exe & ",allow", DirFile("rules.db"))
+            Assert.True(WaitFor(Function() DirFile("rules.db").Contains(exe & ",allow"), 5))
             Assert.Null(PromptFor("askallow", 8))
         Finally
-            blocked.Kill()
-            allowed.Kill()
+            Try : allowed.Kill() : Catch : End Try
         End Try
     End Sub
 
@@ -78,8 +80,8 @@ Public Class FirewallTests
             Assert.Null(PromptFor("gameunknown", 7))
             Assert.False(UI(Function() Win.blocklist.Contains(unknown.MainModule.FileName)))
         Finally
-            unknown.Kill()
-            blocked.Kill()
+            Try : unknown.Kill() : Catch : End Try
+            Try : blocked.Kill() : Catch : End Try
             Mode(False, False)
         End Try
     End Sub
@@ -99,10 +101,10 @@ Public Class FirewallTests
                 Assert.Null(PromptFor("autolow", 1))
                 Assert.Null(Alert1For("autolow", 1))
             Finally
-                low.Kill()
+                Try : low.Kill() : Catch : End Try
             End Try
         Finally
-            high.Kill()
+            Try : high.Kill() : Catch : End Try
             Mode(False, False)
         End Try
     End Sub
@@ -115,7 +117,7 @@ Public Class FirewallTests
         Try
             Assert.Null(PromptFor("firewalloff", 9))
         Finally
-            p.Kill()
+            Try : p.Kill() : Catch : End Try
             UI(Sub() Win.CheckBox6.Checked = True)
         End Try
     End Sub

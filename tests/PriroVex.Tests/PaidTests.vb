@@ -12,12 +12,12 @@ Public Class PaidTests
     End Sub
 
     Private Shared Function Login(ByVal button As Button, ByVal password As String) As String
-        Dim click = Win.BeginInvoke(New Action(Sub() button.PerformClick()))
+        Dim pending = Win.BeginInvoke(New Action(Sub() Click(button)))
         Dim f = WaitForm("login", 10)
         Type(f, password)
         ClickButton(f, "OK")
         Dim message = WaitMessage(2)
-        Win.EndInvoke(click)
+        Win.EndInvoke(pending)
         Return message
     End Function
 
@@ -26,11 +26,11 @@ Public Class PaidTests
         Dim w = Win
         Settings.pro = True
         Try
-            Dim click = w.BeginInvoke(New Action(Sub() w.CheckBox22.Checked = True))
+            Dim pending = w.BeginInvoke(New Action(Sub() w.CheckBox22.Checked = True))
             Dim f = WaitForm("pass", 10)
             Type(f, "s3cret")
             ClickButton(f, "OK")
-            w.EndInvoke(click)
+            w.EndInvoke(pending)
             Assert.True(Settings.passwordset)
             Assert.Equal("s3cret", Settings.password)
             UI(Sub() w.scantab.BringToFront())
@@ -68,7 +68,7 @@ Public Class PaidTests
             Assert.False(File.Exists(evilExe))
             Assert.Contains("evilapp was blocked,", DirFile("logs/logs.txt"))
             Assert.False(spared.HasExited)
-            UI(Sub() w.Button8.PerformClick())
+            UI(Sub() Click(w.Button8))
             Dim v = WaitForm("vault", 5)
             Assert.Contains(evilExe, UI(Function() v.Controls.OfType(Of ListView)().First().Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToList()))
             CloseForm(v)
@@ -77,7 +77,7 @@ Public Class PaidTests
                    w.CheckBox8.Checked = False
                    w.ComboBox3.SelectedItem = "Normal mode"
                End Sub)
-            spared.Kill()
+            Try : spared.Kill() : Catch : End Try
             Settings.pro = False
         End Try
     End Sub
@@ -103,7 +103,7 @@ Public Class PaidTests
         Settings.pro = True
         Settings.serial = "TEST-SERIAL-1"
         Try
-            UI(Sub() w.Button3.PerformClick())
+            UI(Sub() Click(w.Button3))
             Dim f = WaitForm("managelicense", 5)
             Assert.Contains("TEST-SERIAL-1", UI(Function() String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text))))
             CloseForm(f)

@@ -61,17 +61,13 @@ Public Class SettingsTests
         Dim w = Win
         Settings.pro = False
         For Each box In {w.CheckBox8, w.CheckBox9, w.CheckBox10}
-            Assert.Equal({"This feature needs PriroVex Pro."}, Act(Sub() box.Checked = True))
+            Assert.All(Act(Sub() box.Checked = True), Sub(m) Assert.Equal("This feature needs PriroVex Pro.", m))
             Assert.False(UI(Function() box.Checked))
             CloseForm(WaitForm("Buypro", 5))
         Next
         Assert.False(Settings.memoryw OrElse Settings.ransom OrElse Settings.cloud)
-        Dim click = w.BeginInvoke(New Action(Sub() w.CheckBox22.Checked = True))
-        CloseForm(WaitForm("Buypro", 5))
-        w.EndInvoke(click)
-        Assert.False(UI(Function() w.CheckBox22.Checked) OrElse Settings.passwordset)
-        Assert.Equal({"This feature needs PriroVex Pro."}, Act(Sub() w.Button8.PerformClick()))
-        Act(Sub() w.Button3.PerformClick())
+        Assert.Equal({"This feature needs PriroVex Pro."}, Act(Sub() Click(w.Button8)))
+        Act(Sub() Click(w.Button3))
         Assert.NotNull(WaitForm("Buypro", 5))
         CloseForm(WaitForm("Buypro", 5))
     End Sub

@@ -20,11 +20,11 @@ Public Class StartTests
     <Fact>
     Public Sub CloseButtonHidesAndTrayCloseAsks()
         Dim w = Win
-        UI(Sub() w.Button1.PerformClick())
+        UI(Sub() Click(w.Button1))
         Assert.False(UI(Function() w.Visible))
-        UI(Sub() w.ToolStripMenuItem1.PerformClick())
+        UI(Sub() Click(w.ToolStripMenuItem1))
         Assert.True(UI(Function() w.Visible))
-        Dim asked = Act(Sub() w.CloseToolStripMenuItem.PerformClick(), DialogResult.No)
+        Dim asked = Act(Sub() Click(w.CloseToolStripMenuItem), DialogResult.No)
         Assert.Equal({"Do you really want to close PriroVex?"}, asked)
         Assert.True(UI(Function() w.Visible))
     End Sub

@@ -19,14 +19,14 @@ Public Class UpdateTests
         Serve("cloud.vendor-site.example/database/compv.txt", "5")
         Serve("cloud.vendor-site.example/database/malvendor.db", "newmalware.exe|test" & vbCrLf)
         Serve("cloud.vendor-site.example/database/complist.db", "newgood.exe" & vbCrLf)
-        Assert.Empty(Act(Sub() w.Button10.PerformClick()))
+        Assert.Empty(Act(Sub() Click(w.Button10)))
         Assert.True(WaitFor(Function() Settings.malvendor = "5" AndAlso Settings.complist = "5", 30))
         Assert.True(CheckDone())
         Assert.Equal("newmalware.exe|test" & vbCrLf, DirFile("malvendor.db"))
         Assert.Equal("newgood.exe" & vbCrLf, DirFile("complist.db"))
         Assert.Equal(Settings.lu, UI(Function() w.Label23.Text))
 
-        Assert.Empty(Act(Sub() w.Button10.PerformClick()))
+        Assert.Empty(Act(Sub() Click(w.Button10)))
         Assert.Equal("PriroVex is up to date.", WaitMessage())
         Assert.True(CheckDone())
     End Sub
@@ -37,12 +37,12 @@ Public Class UpdateTests
         File.Copy(Path.Combine(Root, "stubs", "updater", "bin", "Debug", "net48", "updater.exe"), Path.Combine(Www, "updates.example", "download", "updater.exe"), True)
         Serve("vendor-site.example/download/fv.txt", "9.9.9.9")
         Try
-            Act(Sub() w.Button10.PerformClick())
+            Act(Sub() Click(w.Button10))
             Assert.True(WaitFor(Function() DirFile("updater.log").Contains("ran with: -silentupdate,"), 30))
             Assert.Contains("A new version is available,", DirFile("logs/logs.txt"))
             Assert.True(CheckDone())
         Finally
-            Serve("vendor-site.example/download/fv.txt", "1.0.0.0")
+            Serve("vendor-site.example/download/fv.txt", Application.ProductVersion)
         End Try
     End Sub
 
@@ -51,13 +51,13 @@ Public Class UpdateTests
         Dim w = Win
         StopServer()
         Try
-            Assert.Empty(Act(Sub() w.Button10.PerformClick()))
+            Assert.Empty(Act(Sub() Click(w.Button10)))
             Assert.Equal("Could not check for updates. Check your internet connection.", WaitMessage())
             Assert.True(CheckDone())
         Finally
             StartServer()
         End Try
-        Assert.Empty(Act(Sub() w.Button10.PerformClick()))
+        Assert.Empty(Act(Sub() Click(w.Button10)))
         Assert.NotNull(WaitMessage())
         Assert.True(CheckDone())
     End Sub
