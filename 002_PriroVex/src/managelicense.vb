@@ -1,8 +1,6 @@
 Public Class managelicense
-    Inherits Form
-    Private WithEvents FormMenu As Panel, Button3 As Button
-    Private Label1, Label2, Label3 As Label
-    Private drag As Boolean, mousex, mousey As Integer
+    Inherits TitledForm
+    Private Label2, Label3 As Label
 
     Public Sub New()
         InitializeComponent()
@@ -10,36 +8,14 @@ Public Class managelicense
 
     Private Sub InitializeComponent()
         ClientSize = New Size(420, 140)
-        BackColor = Color.FromArgb(41, 41, 41)
-        ForeColor = Color.WhiteSmoke
-        Font = New Font("Segoe UI", 11.25!)
-        FormBorderStyle = FormBorderStyle.None
         StartPosition = FormStartPosition.CenterScreen
         Text = "Licence"
-        FormMenu = New Panel With {.BackColor = Color.FromArgb(37, 37, 37), .Dock = DockStyle.Top, .Height = 44}
-        Label1 = New Label With {.Text = "PriroVex", .AutoSize = True, .Location = New Point(12, 9), .Font = New Font("Segoe UI Semibold", 14.25!, FontStyle.Bold)}
-        Button3 = New Button With {.Text = "r", .FlatStyle = FlatStyle.Flat, .Font = New Font("Webdings", 11.25!, FontStyle.Regular, GraphicsUnit.Point, 2), .Bounds = New Rectangle(376, 4, 41, 37)}
-        Button3.FlatAppearance.BorderSize = 0
-        FormMenu.Controls.AddRange({Label1, Button3})
         Label2 = New Label With {.Text = "Your licence:", .AutoSize = True, .Location = New Point(12, 60)}
         Label3 = New Label With {.AutoEllipsis = True, .Bounds = New Rectangle(12, 90, 396, 26), .Font = New Font("Consolas", 12.0!)}
-        Controls.AddRange({Label2, Label3, FormMenu})
+        Controls.AddRange({Label2, Label3})
     End Sub
 
     Private Sub managelicense_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Label3.Text = My.Settings.serial
-    End Sub
-
-    Private Sub FormMenu_MouseDown(sender As Object, e As MouseEventArgs) Handles FormMenu.MouseDown
-        drag = True : mousex = MousePosition.X - Left : mousey = MousePosition.Y - Top
-    End Sub
-    Private Sub FormMenu_MouseMove(sender As Object, e As MouseEventArgs) Handles FormMenu.MouseMove
-        If drag Then Location = New Point(MousePosition.X - mousex, MousePosition.Y - mousey)
-    End Sub
-    Private Sub FormMenu_MouseUp(sender As Object, e As MouseEventArgs) Handles FormMenu.MouseUp
-        drag = False
-    End Sub
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        Close()
     End Sub
 End Class

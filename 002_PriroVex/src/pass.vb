@@ -1,9 +1,8 @@
 Public Class pass
-    Inherits Form
-    Private WithEvents FormMenu As Panel, Button3 As Button, Button1 As Button
-    Private Label1, Label2, Label3 As Label, TextBox1, TextBox2 As TextBox
+    Inherits TitledForm
+    Private WithEvents Button1 As Button
+    Private Label2, Label3 As Label, TextBox1, TextBox2 As TextBox
     Private cb(3) As CheckBox
-    Private drag As Boolean, mousex, mousey As Integer
 
     Public Sub New()
         InitializeComponent()
@@ -11,17 +10,8 @@ Public Class pass
 
     Private Sub InitializeComponent()
         ClientSize = New Size(380, 330)
-        BackColor = Color.FromArgb(41, 41, 41)
-        ForeColor = Color.WhiteSmoke
-        Font = New Font("Segoe UI", 11.25!)
-        FormBorderStyle = FormBorderStyle.None
         StartPosition = FormStartPosition.CenterScreen
         Text = "Set password"
-        FormMenu = New Panel With {.BackColor = Color.FromArgb(37, 37, 37), .Dock = DockStyle.Top, .Height = 44}
-        Label1 = New Label With {.Text = "PriroVex", .AutoSize = True, .Location = New Point(12, 9), .Font = New Font("Segoe UI Semibold", 14.25!, FontStyle.Bold)}
-        Button3 = New Button With {.Text = "r", .FlatStyle = FlatStyle.Flat, .Font = New Font("Webdings", 11.25!, FontStyle.Regular, GraphicsUnit.Point, 2), .Bounds = New Rectangle(336, 4, 41, 37)}
-        Button3.FlatAppearance.BorderSize = 0
-        FormMenu.Controls.AddRange({Label1, Button3})
         ShowInTaskbar = False
         Label2 = New Label With {.Text = "Password:", .AutoSize = True, .Location = New Point(12, 56)}
         Label3 = New Label With {.Text = "Repeat password:", .AutoSize = True, .Location = New Point(12, 116)}
@@ -32,7 +22,7 @@ Public Class pass
             cb(i) = New CheckBox With {.Text = caps(i), .AutoSize = True, .Location = New Point(12, 180 + i * 28)}
         Next
         Button1 = New Button With {.Text = "OK", .FlatStyle = FlatStyle.Flat, .Bounds = New Rectangle(268, 286, 100, 34)}
-        Controls.AddRange({Label2, TextBox1, Label3, TextBox2, cb(0), cb(1), cb(2), cb(3), Button1, FormMenu})
+        Controls.AddRange({Label2, TextBox1, Label3, TextBox2, cb(0), cb(1), cb(2), cb(3), Button1})
         AcceptButton = Button1
     End Sub
 
@@ -60,19 +50,6 @@ Public Class pass
             .passwordset = True
             .Save()
         End With
-        Close()
-    End Sub
-
-    Private Sub FormMenu_MouseDown(sender As Object, e As MouseEventArgs) Handles FormMenu.MouseDown
-        drag = True : mousex = MousePosition.X - Left : mousey = MousePosition.Y - Top
-    End Sub
-    Private Sub FormMenu_MouseMove(sender As Object, e As MouseEventArgs) Handles FormMenu.MouseMove
-        If drag Then Location = New Point(MousePosition.X - mousex, MousePosition.Y - mousey)
-    End Sub
-    Private Sub FormMenu_MouseUp(sender As Object, e As MouseEventArgs) Handles FormMenu.MouseUp
-        drag = False
-    End Sub
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Close()
     End Sub
 End Class
