@@ -85,7 +85,7 @@ Partial Public Class Main
                 ' endless loop alive when a process exits between the netstat snapshot and
                 ' GetProcessById.
                 On Error Resume Next
-                For b = 5 To textBox19.Lines.Count - 1
+                For b = 4 To textBox19.Lines.Count - 1
                     If blockedfire = True Then
                         stridss = textBox19.Lines(b).ToString
                         If Not stridss = "" Then
@@ -298,7 +298,7 @@ Partial Public Class Main
         Dim pport As String
         Dim dst As String
         Dim pid As String
-        For ctu = 5 To TextBox1.Lines.Count
+        For ctu = 4 To TextBox1.Lines.Count
             Dim str As String = TextBox1.Lines(ctu).ToString
             If Not str = "" Then
                 On Error Resume Next

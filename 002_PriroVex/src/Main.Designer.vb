@@ -4,6 +4,9 @@ Partial Class Main
 
     Public Sub New()
         InitializeComponent()
+        ' Mono makes the window anew when ShowInTaskbar changes, and inside Load that loses its
+        ' handle: a -boot start leaves the taskbar before the window is made.
+        ShowInTaskbar = Not Environment.GetCommandLineArgs().Contains("-boot")
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -7,7 +7,7 @@ Partial Public Class Main
     Public newversion, nsecure, secure, rulesuccess, sure, updated, ransomwarn As String
     Public errormsg, updcancel, wasblocked As String
     Public licenseallow, monitorallow, settingsallow, updateallow As Boolean
-    Dim silent, drag, loadedupd As Boolean
+    Dim silent, drag, loadedupd, started As Boolean
     Dim vendorupdatec As Boolean = True
     Dim compupdatec As Boolean = True
     Dim vendorupd, compupd As String
@@ -16,6 +16,13 @@ Partial Public Class Main
     Dim complist As New List(Of String)
     Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        ' Mono raises Load again when ShowInTaskbar changes and makes the window anew: the start runs
+        ' once, and the new window's controls are stacked again in their order.
+        If started Then
+            BeginInvoke(New MethodInvoker(Sub() restack(Me)))
+            Exit Sub
+        End If
+        started = True
         Dim args As String() = Environment.GetCommandLineArgs()
         For i = 1 To args.Length - 1
             If args(i) = "-boot" Then
@@ -160,6 +167,13 @@ Partial Public Class Main
         rtpthread.Start()
     End Sub
 
+    Private Sub restack(ByVal parent As Control)
+        For Each c As Control In parent.Controls.Cast(Of Control)().Reverse().ToList()
+            c.BringToFront()
+            restack(c)
+        Next
+    End Sub
+
     Private Sub Main_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Settings.Save()
         If e.CloseReason = CloseReason.UserClosing Then
@@ -287,6 +301,7 @@ Partial Public Class Main
     Private Sub CloseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseToolStripMenuItem.Click
         Dim result = MsgBox(sure, MsgBoxStyle.YesNo, sure)
         If result = MsgBoxResult.Yes Then
+            NotifyIcon1.Visible = False
             Application.Exit()
         End If
     End Sub
