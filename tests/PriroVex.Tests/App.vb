@@ -26,6 +26,7 @@ Friend Module App
     Public ReadOnly Www As String = Path.Combine(Temp, "www")
     Public Port As Integer
     Private form As PriroVex.Main
+    Private uiThread As Thread
     Private server As Process
     Private ReadOnly progs As New List(Of Process)
     Private ReadOnly listeners As New List(Of TcpListener)
@@ -90,25 +91,27 @@ Friend Module App
         File.WriteAllText(Path.Combine(Dir, "language", "Testlang.lng"), File.ReadAllText(Path.Combine(Dir, "language", "English.lng")).Replace("secure=Protected", "secure=Geschuetzt").Replace("enabledd=Enabled", "enabledd=An").Replace("Label9=Status", "Label9=Zustand").Replace("label3=A program was blocked!", "label3=Programm blockiert!"))
         Settings.Save()
         Dim ready As New ManualResetEvent(False)
-        Dim t As New Thread(Sub()
-                                form = PriroVex.My.MyProject.Forms.Main
-                                AddHandler form.Shown, Sub() ready.Set()
-                                Application.Run(form)
-                            End Sub)
-        t.IsBackground = True
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
+        uiThread = New Thread(Sub()
+                                      form = PriroVex.My.MyProject.Forms.Main
+                                      AddHandler form.Shown, Sub() ready.Set()
+                                      Application.Run(form)
+                                  End Sub)
+        uiThread.IsBackground = True
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.Start()
         ready.WaitOne(60000)
     End Sub
 
-    ''' <summary>After the last test: the program exits as from its tray menu, and the hosts stop.</summary>
+    ''' <summary>After the last test: the tray's Close, Yes must hide the icon and end the message loop; the hosts stop.</summary>
     Public Sub Quit()
         If form Is Nothing Then Return
-        form.Invoke(Sub() Application.Exit())
+        Act(Sub() Click(form.CloseToolStripMenuItem), DialogResult.Yes)
+        Dim ended As Boolean = uiThread.Join(10000) AndAlso Not form.NotifyIcon1.Visible
         StopServer()
         For Each p In progs
             Try : p.Kill() : Catch : End Try
         Next
+        If Not ended Then Throw New Exception("The tray's Close, Yes did not end the program.")
     End Sub
 
     Public Sub StartServer()

@@ -17,6 +17,8 @@ Public Class PagesTests
         Dim p = RunProgram(exe)
         Threading.Thread.Sleep(500)
         Act(Sub() Click(w.Button5))
+        ' Every connection line of the table read (TextBox1) is listed, from the first one on.
+        Assert.Equal(UI(Function() w.TextBox1.Lines.Skip(4).Count(Function(l) l <> "")), UI(Function() w.ListView1.Items.Count))
         Dim item = UI(Function() w.ListView1.Items.Cast(Of ListViewItem).FirstOrDefault(Function(i) i.SubItems.Count > 5 AndAlso i.SubItems(5).Text = "monitorme"))
         Assert.NotNull(item)
         Assert.Equal(CStr(p.Id), item.Text.Trim())

@@ -18,12 +18,18 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub CloseButtonHidesAndTrayCloseAsks()
+    Public Sub CloseButtonHidesTrayOpenShowsAndTrayCloseAsks()
         Dim w = Win
+        ' Out of the taskbar, as a -boot start leaves it; were the start run again, it would add the logon task.
+        UI(Sub() w.ShowInTaskbar = False)
+        Settings.startup = True
         UI(Sub() Click(w.Button1))
         Assert.False(UI(Function() w.Visible))
         UI(Sub() Click(w.ToolStripMenuItem1))
-        Assert.True(UI(Function() w.Visible))
+        Assert.True(UI(Function() w.Visible AndAlso w.ShowInTaskbar))
+        Dim tasks = Path.Combine(Temp, "state", "tasks")
+        Assert.False(WaitFor(Function() Directory.Exists(tasks) AndAlso Directory.GetFiles(tasks).Any(), 3))
+        Settings.startup = False
         Dim asked = Act(Sub() Click(w.CloseToolStripMenuItem), DialogResult.No)
         Assert.Equal({"Do you really want to close PriroVex?"}, asked)
         Assert.True(UI(Function() w.Visible))
