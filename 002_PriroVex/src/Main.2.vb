@@ -127,12 +127,12 @@ Partial Public Class Main
 
                             ElseIf My.Settings.automode = True Then
                                 ' High aggressiveness blocks every program not in safelist and
-                                ' also adds it to blocklist.
+                                ' also adds it to blocklist, once.
                                 If My.Settings.automodeagg = "High" Then
                                     If safelist.Contains(aa1) Then Continue For
                                     If Not myProcess1.pname.ToLower = "system" Then
                                         If isenabledd() = True Then
-                                            blocklist.Add(aa1)
+                                            If Not blocklist.Contains(aa1) Then blocklist.Add(aa1)
                                             If tempblock.Contains(aa1) Then Continue For
                                             addrule(aa1)
                                             Invoke(New DA(AddressOf myProcess1.fur7)) : Invoke(New DA(AddressOf myProcess1.fur8)) : Invoke(New DA(AddressOf myProcess1.fur27))
@@ -155,9 +155,8 @@ Partial Public Class Main
                                         End If
                                     Else
                                         ' In low auto mode a program that is not blocked is
-                                        ' learned as trusted. Later polls then skip it through
-                                        ' safelist.
-                                        safelist.Add(aa1)
+                                        ' learned as trusted, once.
+                                        If Not safelist.Contains(aa1) Then safelist.Add(aa1)
                                     End If
                                 End If
                             Else
@@ -216,7 +215,8 @@ Partial Public Class Main
     End Sub
     Private Sub TerminateProcessToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TerminateProcessToolStripMenuItem.Click
         ' The log line is written before the kill is tried, so it is logged even when the kill
-        ' fails.
+        ' fails. With no row chosen there is nothing to end.
+        If ListView1.FocusedItem Is Nothing Then Exit Sub
         Dim lol As New StreamWriter(Application.StartupPath + "\logs\logs.txt", True)
         lol.WriteLine(ListView1.FocusedItem.Text + networkterminate + "," + CStr(DateTime.Now))
         lol.Close()
@@ -298,7 +298,7 @@ Partial Public Class Main
         Dim pport As String
         Dim dst As String
         Dim pid As String
-        For ctu = 4 To TextBox1.Lines.Count
+        For ctu = 4 To TextBox1.Lines.Count - 1
             Dim str As String = TextBox1.Lines(ctu).ToString
             If Not str = "" Then
                 On Error Resume Next
@@ -502,6 +502,8 @@ Partial Public Class Main
                     Key.Close()
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                Exit Sub
             End Try
             Try
                 ' /F replaces a task of the same name. This name must match the one deleted in

@@ -358,6 +358,7 @@ Partial Public Class Main
                     MsgBox(errormsg, MsgBoxStyle.Critical)
                 End If
                 Invoke(Sub() Button10.Enabled = True)
+                loaddb()
                 Exit Sub
             End If
             If Not Application.ProductVersion = isversion Then
@@ -384,7 +385,9 @@ Partial Public Class Main
                     vendorupd = versionvendor
                 End If
             Catch ex As Exception
-                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                If silent = False Then
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                End If
             End Try
             Try
                 Dim compcheck As New WebClient
@@ -395,7 +398,9 @@ Partial Public Class Main
                     compupd = versionsite
                 End If
             Catch ex As Exception
-                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                If silent = False Then
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                End If
             End Try
 
             If vendoruptodate = True And compuptodate = True Then
@@ -421,29 +426,34 @@ Partial Public Class Main
                 MsgBox(checkint, MsgBoxStyle.Critical)
             End If
             Invoke(Sub() Button10.Enabled = True)
+            loaddb()
         End Try
     End Sub
 
     Private Sub vendordownlaod_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles vendordownlaod.DownloadFileCompleted
         Try
-            File.Copy(Application.StartupPath + "\malvendor2.db", Application.StartupPath + "\malvendor.db", True)
+            If e.Error Is Nothing And Not e.Cancelled Then
+                File.Copy(Application.StartupPath + "\malvendor2.db", Application.StartupPath + "\malvendor.db", True)
+                My.Settings.malvendor = vendorupd
+            End If
         Catch ex As Exception
 
         End Try
         File.Delete(Application.StartupPath + "\malvendor2.db")
         vendorupdatec = True
-        My.Settings.malvendor = vendorupd
     End Sub
 
     Private Sub compdownlaod_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles compdownlaod.DownloadFileCompleted
         Try
-            File.Copy(Application.StartupPath + "\complist2.db", Application.StartupPath + "\complist.db", True)
+            If e.Error Is Nothing And Not e.Cancelled Then
+                File.Copy(Application.StartupPath + "\complist2.db", Application.StartupPath + "\complist.db", True)
+                My.Settings.complist = compupd
+            End If
         Catch ex As Exception
 
         End Try
         File.Delete(Application.StartupPath + "\complist2.db")
         compupdatec = True
-        My.Settings.complist = compupd
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick

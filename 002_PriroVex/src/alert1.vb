@@ -74,7 +74,7 @@ Public Class alert1
         Me.Close()
     End Sub
 
-    Private Sub Timer1_Tick_1(sender As Object, e As EventArgs) Handles Timer1.Tick
+    Private Sub Timer1_Tick_1(sender As Object, e As EventArgs)
         count.Text -= 1
         If count.Text = "0" Then
             count.Text = "15"

@@ -202,7 +202,7 @@ Partial Public Class Main
                 End Try
             Next
             ' The file is rewritten once after all removals. The success message appears only if
-            ' the write completes, and write failures are silent.
+            ' the write completes; a failed write is reported.
             Try
                 Dim file As System.IO.StreamWriter
                 file = New System.IO.StreamWriter(Application.StartupPath & "\rules.db")
@@ -215,7 +215,7 @@ Partial Public Class Main
                 file.Close()
                 MsgBox(rulesuccess, MsgBoxStyle.Information)
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
         End If
     End Sub
@@ -274,19 +274,23 @@ Partial Public Class Main
         Label8.ForeColor = Color.Gray
         Label11.ForeColor = Color.White
         ListView3.Items.Clear()
-        Dim file As System.IO.StreamReader
-        file = New System.IO.StreamReader(Application.StartupPath & "\rules.db")
-        Do While file.Peek() > -1
-            Dim data As String
-            data = file.ReadLine
-            Dim separatordata As String() = data.Split(New Char() {","c})
-            If separatordata(1) = ruleblock Then
-                ListView3.Items.Add(separatordata(0)).SubItems.Add(blockd)
-            Else
-                ListView3.Items.Add(separatordata(0)).SubItems.Add(allowd)
-            End If
-        Loop
-        file.Close()
+        ' Before any rule is saved there is no rules.db, and the page stays empty.
+        If IO.File.Exists(Application.StartupPath & "\rules.db") Then
+            Using file As New System.IO.StreamReader(Application.StartupPath & "\rules.db")
+                Do While file.Peek() > -1
+                    Dim data As String
+                    data = file.ReadLine
+                    ' The tag follows the last comma: a path may hold commas.
+                    If data.LastIndexOf(","c) < 0 Then Continue Do
+                    Dim separatordata As String() = {data.Remove(data.LastIndexOf(","c)), data.Substring(data.LastIndexOf(","c) + 1)}
+                    If separatordata(1) = ruleblock Then
+                        ListView3.Items.Add(separatordata(0)).SubItems.Add(blockd)
+                    Else
+                        ListView3.Items.Add(separatordata(0)).SubItems.Add(allowd)
+                    End If
+                Loop
+            End Using
+        End If
         Panel15.BringToFront()
     End Sub
     Private Sub Panel9_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel9.MouseEnter
@@ -303,19 +307,23 @@ Partial Public Class Main
         Label8.ForeColor = Color.Gray
         Label11.ForeColor = Color.White
         ListView3.Items.Clear()
-        Dim file As System.IO.StreamReader
-        file = New System.IO.StreamReader(Application.StartupPath & "\rules.db")
-        Do While file.Peek() > -1
-            Dim data As String
-            data = file.ReadLine
-            Dim separatordata As String() = data.Split(New Char() {","c})
-            If separatordata(1) = ruleblock Then
-                ListView3.Items.Add(separatordata(0)).SubItems.Add(blockd)
-            Else
-                ListView3.Items.Add(separatordata(0)).SubItems.Add(allowd)
-            End If
-        Loop
-        file.Close()
+        ' Before any rule is saved there is no rules.db, and the page stays empty.
+        If IO.File.Exists(Application.StartupPath & "\rules.db") Then
+            Using file As New System.IO.StreamReader(Application.StartupPath & "\rules.db")
+                Do While file.Peek() > -1
+                    Dim data As String
+                    data = file.ReadLine
+                    ' The tag follows the last comma: a path may hold commas.
+                    If data.LastIndexOf(","c) < 0 Then Continue Do
+                    Dim separatordata As String() = {data.Remove(data.LastIndexOf(","c)), data.Substring(data.LastIndexOf(","c) + 1)}
+                    If separatordata(1) = ruleblock Then
+                        ListView3.Items.Add(separatordata(0)).SubItems.Add(blockd)
+                    Else
+                        ListView3.Items.Add(separatordata(0)).SubItems.Add(allowd)
+                    End If
+                Loop
+            End Using
+        End If
         Panel15.BringToFront()
     End Sub
     Private Sub Label8_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label8.MouseEnter
@@ -486,14 +494,30 @@ Partial Public Class Main
         Panel14.BackColor = Color.FromArgb(45, 45, 45)
     End Sub
     ''' <summary>
-    ''' Returns True only when the file carries an Authenticode signature whose certificate chain
-    ''' builds. An unsigned file makes CreateFromSignedFile throw, which returns False.
+    ''' Returns True only when the file carries a valid Authenticode signature over its present
+    ''' contents and the certificate chain builds. An unsigned file makes CreateFromSignedFile
+    ''' throw, which returns False.
     ''' </summary>
     Private Function checkfile(ByVal filep As String)
         Dim OP As New X509Certificate2
         Try
             Dim cer As X509Certificate = X509Certificate.CreateFromSignedFile(filep)
             OP = New X509Certificate2(cer)
+            ' CreateFromSignedFile only reads the certificate. The signature must be valid and the
+            ' file's hash (all but the checksum, the certificate table entry and that table) must
+            ' be the one that was signed, or the file was changed after signing.
+            Dim pe As Byte() = File.ReadAllBytes(filep)
+            Dim opt As Integer = BitConverter.ToInt32(pe, &H3C) + 24
+            Dim dir As Integer = opt + If(BitConverter.ToUInt16(pe, opt) = &H10B, 128, 144)
+            Dim table As Integer = BitConverter.ToInt32(pe, dir)
+            Dim cms As New Pkcs.SignedCms()
+            cms.Decode(pe.Skip(table + 8).Take(BitConverter.ToInt32(pe, dir + 4) - 8).ToArray())
+            cms.CheckSignature(True)
+            Dim hash As HashAlgorithm = HashAlgorithm.Create(cms.SignerInfos(0).DigestAlgorithm.FriendlyName)
+            hash.TransformBlock(pe, 0, opt + 64, Nothing, 0)
+            hash.TransformBlock(pe, opt + 68, dir - opt - 68, Nothing, 0)
+            hash.TransformFinalBlock(pe, dir + 8, table - dir - 8)
+            If Not cms.ContentInfo.Content.Skip(cms.ContentInfo.Content.Length - hash.Hash.Length).SequenceEqual(hash.Hash) Then Return False
             Dim chain As New X509Chain()
             ' Revocation is checked online for every certificate except the root, so the check may
             ' contact the network.
@@ -578,7 +602,9 @@ Partial Public Class Main
             file = New System.IO.StreamReader(Application.StartupPath & "\rules.db")
             Do While file.Peek() > -1
                 Dim rulesline As String = file.ReadLine
-                Dim separatordata As String() = rulesline.Split(New Char() {","c})
+                ' The tag follows the last comma: a path may hold commas.
+                If rulesline.LastIndexOf(","c) < 0 Then Continue Do
+                Dim separatordata As String() = {rulesline.Remove(rulesline.LastIndexOf(","c)), rulesline.Substring(rulesline.LastIndexOf(","c) + 1)}
                 If separatordata(1).ToLower = ruleblock Then
                     blocklist.Add(separatordata(0))
                     tempblock.Add(separatordata(0))

@@ -93,6 +93,8 @@ Public Class FirewallTests
         Try
             Assert.NotNull(Alert1For("autohigh"))
             Assert.True(UI(Function() Win.blocklist.Contains(high.MainModule.FileName)))
+            ' Later polls add it to the list no more.
+            Assert.False(WaitFor(Function() UI(Function() Win.blocklist.Where(Function(f) f = high.MainModule.FileName).Count > 1), 8))
             Mode(False, True, "Low")
             Dim low = RunProgram(NewProgram("autolow"))
             Try
@@ -100,6 +102,7 @@ Public Class FirewallTests
                 Assert.True(WaitFor(Function() UI(Function() Win.safelist.Contains(exe))))
                 Assert.Null(PromptFor("autolow", 1))
                 Assert.Null(Alert1For("autolow", 1))
+                Assert.False(WaitFor(Function() UI(Function() Win.safelist.Where(Function(f) f = exe).Count > 1), 8))
             Finally
                 Try : low.Kill() : Catch : End Try
             End Try

@@ -35,8 +35,8 @@ Public Class PagesTests
     <Fact>
     Public Sub RulesAddedShowAndRemovingABlockedOneDeletesItsRule()
         Dim w = Win
-        Dim trusted = NewProgram("trustedrule")
-        Dim blocked = NewProgram("blockedrule")
+        Dim trusted = NewProgram("trusted,rule")
+        Dim blocked = NewProgram("blocked,rule")
         UI(Sub() ChooseFile(w.OpenFileDialog1, trusted))
         UI(Sub() ChooseFile(w.OpenFileDialog2, blocked))
         Assert.Contains(trusted & ",allow", DirFile("rules.db"))
@@ -55,6 +55,18 @@ Public Class PagesTests
         Assert.True(WaitFor(Function() Not StateFile("netsh_rules.txt").Contains(blocked), 5))
         Assert.DoesNotContain(blocked, DirFile("rules.db"))
         Assert.Contains(trusted & ",allow", DirFile("rules.db"))
+        ' A path with a comma is read back whole at the next start too.
+        UI(Sub() w.safelist.Remove(trusted))
+        CallMain("loadwhitelist")
+        Assert.True(UI(Function() w.safelist.Contains(trusted)))
+        ' Before any rule is saved, the page is empty.
+        File.Move(Path.Combine(Dir, "rules.db"), Path.Combine(Temp, "rules.db"))
+        Try
+            Act(Sub() Click(w.Label8))
+            Assert.Equal(0, UI(Function() w.ListView3.Items.Count))
+        Finally
+            File.Move(Path.Combine(Temp, "rules.db"), Path.Combine(Dir, "rules.db"))
+        End Try
     End Sub
 
     <Fact>

@@ -15,6 +15,16 @@ Public Class UpdateTests
         Dim w = Win
         Settings.malvendor = "4"
         Settings.complist = "4"
+        ' A database that fails to download is neither copied nor recorded.
+        Serve("cloud.vendor-site.example/database/vendornumber.txt", "5")
+        Serve("cloud.vendor-site.example/database/compv.txt", "4")
+        File.Delete(Path.Combine(Www, "cloud.vendor-site.example/database/malvendor.db"))
+        File.WriteAllText(Path.Combine(Dir, "malvendor.db"), "kept.exe|test" & vbCrLf)
+        Assert.Empty(Act(Sub() Click(w.Button10)))
+        Assert.True(CheckDone())
+        Assert.Equal("4", Settings.malvendor)
+        Assert.Equal("kept.exe|test" & vbCrLf, DirFile("malvendor.db"))
+
         Serve("cloud.vendor-site.example/database/vendornumber.txt", "5")
         Serve("cloud.vendor-site.example/database/compv.txt", "5")
         Serve("cloud.vendor-site.example/database/malvendor.db", "newmalware.exe|test" & vbCrLf)
@@ -50,10 +60,13 @@ Public Class UpdateTests
     Public Sub FailedCheckSaysSoAndALaterClickChecksAgain()
         Dim w = Win
         StopServer()
+        File.WriteAllText(Path.Combine(Dir, "malvendor.db"), "offline.exe|test" & vbCrLf)
         Try
             Assert.Empty(Act(Sub() Click(w.Button10)))
             Assert.Equal("Could not check for updates. Check your internet connection.", WaitMessage())
             Assert.True(CheckDone())
+            ' The databases on disk are loaded all the same.
+            Assert.True(WaitFor(Function() CType(GetType(PriroVex.Main).GetField("malvendor", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w), List(Of String)).Contains("offline.exe"), 5))
         Finally
             StartServer()
         End Try
