@@ -114,12 +114,12 @@ Partial Public Class Main
                                             ' polls.
                                             If tempblock.Contains(aa1) Then Continue For
                                             addrule(aa1)
-                                            ' Invoke runs each fur step on the form's thread, one
+                                            ' Invoke runs each step on the form's thread, one
                                             ' after another, because this loop does not run on the
                                             ' UI thread.
-                                            Invoke(New DA(AddressOf myProcess1.fur1)) : Invoke(New DA(AddressOf myProcess1.fur2)) : Invoke(New DA(AddressOf myProcess1.fur3))
+                                            Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                         Else
-                                            Invoke(New DA(AddressOf myProcess1.fur4)) : Invoke(New DA(AddressOf myProcess1.fur5)) : Invoke(New DA(AddressOf myProcess1.fur6))
+                                            Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                         End If
                                     End If
                                 Else : Continue For
@@ -135,10 +135,10 @@ Partial Public Class Main
                                             If Not blocklist.Contains(aa1) Then blocklist.Add(aa1)
                                             If tempblock.Contains(aa1) Then Continue For
                                             addrule(aa1)
-                                            Invoke(New DA(AddressOf myProcess1.fur7)) : Invoke(New DA(AddressOf myProcess1.fur8)) : Invoke(New DA(AddressOf myProcess1.fur27))
+                                            Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                         Else
                                             If Not tempblock.Contains(aa1) Then addrule(aa1)
-                                            Invoke(New DA(AddressOf myProcess1.fur9)) : Invoke(New DA(AddressOf myProcess1.fur10)) : Invoke(New DA(AddressOf myProcess1.fur11))
+                                            Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                         End If
                                     End If
                                 Else
@@ -147,10 +147,10 @@ Partial Public Class Main
                                             If isenabledd() = True Then
                                                 If tempblock.Contains(aa1) Then Continue For
                                                 addrule(aa1)
-                                                Invoke(New DA(AddressOf myProcess1.fur12)) : Invoke(New DA(AddressOf myProcess1.fur13)) : Invoke(New DA(AddressOf myProcess1.fur14))
+                                                Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                             Else
                                                 If Not tempblock.Contains(aa1) Then addrule(aa1)
-                                                Invoke(New DA(AddressOf myProcess1.fur15)) : Invoke(New DA(AddressOf myProcess1.fur16)) : Invoke(New DA(AddressOf myProcess1.fur17))
+                                                Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                             End If
                                         End If
                                     Else
@@ -169,11 +169,11 @@ Partial Public Class Main
                                         If isenabledd() = True Then
                                             If tempblock.Contains(aa1) Then Continue For
                                             addrule(aa1)
-                                            Invoke(New DA(AddressOf myProcess1.fur18)) : Invoke(New DA(AddressOf myProcess1.fur19)) : Invoke(New DA(AddressOf myProcess1.fur28))
+                                            Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                             Continue For
                                         Else
                                             If Not tempblock.Contains(aa1) Then addrule(aa1)
-                                            Invoke(New DA(AddressOf myProcess1.fur20)) : Invoke(New DA(AddressOf myProcess1.fur21)) : Invoke(New DA(AddressOf myProcess1.fur29))
+                                            Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                             Continue For
                                         End If
                                     End If
@@ -181,7 +181,7 @@ Partial Public Class Main
                                 If Not safelist.Contains(aa1) Then
                                     If Not myProcess1.pname.ToLower = "system" Then
                                         If Not blocklist.Contains(aa1) Then
-                                            Invoke(New DA(AddressOf myProcess1.fur22)) : Invoke(New DA(AddressOf myProcess1.fur23)) : Invoke(New DA(AddressOf myProcess1.fur24))
+                                            Invoke(New DA(AddressOf myProcess1.newprompt)) : Invoke(New DA(AddressOf myProcess1.promptpath)) : Invoke(New DA(AddressOf myProcess1.promptpid))
                                             Dim ip As String
                                             Dim po() As String
                                             Dim tst As New TextBox()
@@ -189,7 +189,7 @@ Partial Public Class Main
                                             po = tst.Text.Split(":")
                                             ip = po(0)
                                             myProcess1.pport = po(1)
-                                            Invoke(New DA(AddressOf myProcess1.fur25)) : Invoke(New DA(AddressOf myProcess1.fur26)) : Invoke(New DA(AddressOf myProcess1.fur30))
+                                            Invoke(New DA(AddressOf myProcess1.promptport)) : Invoke(New DA(AddressOf myProcess1.placeprompt)) : Invoke(New DA(AddressOf myProcess1.showprompt))
                                         End If
                                     End If
                                 End If
