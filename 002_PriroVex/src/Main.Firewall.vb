@@ -26,7 +26,7 @@ Partial Public Class Main
     ''' True only while loadingsettings is running.
     ''' </summary>
     Dim loadsett As Boolean
-    Dim aa1 As String
+    Dim exepath As String
     Dim cdrive As String
     Dim disabledd, enabledd As String
     Dim highf, lowf As String
@@ -96,15 +96,15 @@ Partial Public Class Main
                             ' process.
                             myProcess1.myPID = Microsoft.VisualBasic.Right(stridss, 5)
                             myProcess1.pname = System.Diagnostics.Process.GetProcessById(myProcess1.myPID).ProcessName
-                            If getfille(myProcess1.myPID) = False Then Continue For
-                            ' By this point aa1 must hold the program's path. When it is empty,
+                            If getfile(myProcess1.myPID) = False Then Continue For
+                            ' By this point exepath must hold the program's path. When it is empty,
                             ' the connection is skipped in every mode.
-                            If aa1 = "" Then Continue For
+                            If exepath = "" Then Continue For
                             ' Game mode is checked before auto mode, so with both on only game
                             ' mode applies. It acts only on blocked programs and skips everything
                             ' else without asking.
                             If My.Settings.gamemode = True Then
-                                If blocklist.Contains(aa1) Then
+                                If blocklist.Contains(exepath) Then
                                     ' The process named "system" is never blocked or asked about,
                                     ' in any mode.
                                     If Not myProcess1.pname.ToLower = "system" Then
@@ -112,8 +112,8 @@ Partial Public Class Main
                                             ' A path already in tempblock has had its rule added,
                                             ' so addrule is not called for it again on later
                                             ' polls.
-                                            If tempblock.Contains(aa1) Then Continue For
-                                            addrule(aa1)
+                                            If tempblock.Contains(exepath) Then Continue For
+                                            addrule(exepath)
                                             ' Invoke runs each step on the form's thread, one
                                             ' after another, because this loop does not run on the
                                             ' UI thread.
@@ -129,58 +129,58 @@ Partial Public Class Main
                                 ' High aggressiveness blocks every program not in safelist and
                                 ' also adds it to blocklist, once.
                                 If My.Settings.automodeagg = "High" Then
-                                    If safelist.Contains(aa1) Then Continue For
+                                    If safelist.Contains(exepath) Then Continue For
                                     If Not myProcess1.pname.ToLower = "system" Then
                                         If isenabledd() = True Then
-                                            If Not blocklist.Contains(aa1) Then blocklist.Add(aa1)
-                                            If tempblock.Contains(aa1) Then Continue For
-                                            addrule(aa1)
+                                            If Not blocklist.Contains(exepath) Then blocklist.Add(exepath)
+                                            If tempblock.Contains(exepath) Then Continue For
+                                            addrule(exepath)
                                             Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                         Else
-                                            If Not tempblock.Contains(aa1) Then addrule(aa1)
+                                            If Not tempblock.Contains(exepath) Then addrule(exepath)
                                             Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                         End If
                                     End If
                                 Else
-                                    If blocklist.Contains(aa1) Then
+                                    If blocklist.Contains(exepath) Then
                                         If Not myProcess1.pname.ToLower = "system" Then
                                             If isenabledd() = True Then
-                                                If tempblock.Contains(aa1) Then Continue For
-                                                addrule(aa1)
+                                                If tempblock.Contains(exepath) Then Continue For
+                                                addrule(exepath)
                                                 Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                             Else
-                                                If Not tempblock.Contains(aa1) Then addrule(aa1)
+                                                If Not tempblock.Contains(exepath) Then addrule(exepath)
                                                 Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                             End If
                                         End If
                                     Else
                                         ' In low auto mode a program that is not blocked is
                                         ' learned as trusted, once.
-                                        If Not safelist.Contains(aa1) Then safelist.Add(aa1)
+                                        If Not safelist.Contains(exepath) Then safelist.Add(exepath)
                                     End If
                                 End If
                             Else
                                 ' Normal mode: trusted programs are skipped, blocked ones get
                                 ' their rule, and only programs in neither list reach the prompt
                                 ' below.
-                                If safelist.Contains(aa1) Then Continue For
-                                If blocklist.Contains(aa1) Then
+                                If safelist.Contains(exepath) Then Continue For
+                                If blocklist.Contains(exepath) Then
                                     If Not myProcess1.pname.ToLower = "system" Then
                                         If isenabledd() = True Then
-                                            If tempblock.Contains(aa1) Then Continue For
-                                            addrule(aa1)
+                                            If tempblock.Contains(exepath) Then Continue For
+                                            addrule(exepath)
                                             Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                             Continue For
                                         Else
-                                            If Not tempblock.Contains(aa1) Then addrule(aa1)
+                                            If Not tempblock.Contains(exepath) Then addrule(exepath)
                                             Invoke(New DA(AddressOf myProcess1.newalert)) : Invoke(New DA(AddressOf myProcess1.alertpid)) : Invoke(New DA(AddressOf myProcess1.showalert))
                                             Continue For
                                         End If
                                     End If
                                 End If
-                                If Not safelist.Contains(aa1) Then
+                                If Not safelist.Contains(exepath) Then
                                     If Not myProcess1.pname.ToLower = "system" Then
-                                        If Not blocklist.Contains(aa1) Then
+                                        If Not blocklist.Contains(exepath) Then
                                             Invoke(New DA(AddressOf myProcess1.newprompt)) : Invoke(New DA(AddressOf myProcess1.promptpath)) : Invoke(New DA(AddressOf myProcess1.promptpid))
                                             Dim ip As String
                                             Dim po() As String

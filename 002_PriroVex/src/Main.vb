@@ -538,9 +538,9 @@ Partial Public Class Main
         Return alert1.isenabledd()
     End Function
 
-    Private Function getfille(ByVal pid As Integer) As Boolean
+    Private Function getfile(ByVal pid As Integer) As Boolean
         Try
-            aa1 = Process.GetProcessById(pid).MainModule.FileName
+            exepath = Process.GetProcessById(pid).MainModule.FileName
             Return True
         Catch ex As Exception
             Return False
