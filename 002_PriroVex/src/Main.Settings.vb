@@ -549,7 +549,7 @@ Partial Public Class Main
     ''' <summary>
     ''' For example, C:\apps\tool.exe gives tool.
     ''' </summary>
-    Private Function getfilenameonly2(ByVal fullpath As String) As String
+    Private Function getfilenamewithoutext(ByVal fullpath As String) As String
         Return Path.GetFileNameWithoutExtension(fullpath)
     End Function
 

@@ -1,8 +1,8 @@
 Imports System.Net
 Imports System.IO
 Partial Public Class Main
-    Private WithEvents vendordownlaod As WebClient
-    Private WithEvents compdownlaod As WebClient
+    Private WithEvents vendordownload As WebClient
+    Private WithEvents compdownload As WebClient
     Public accessdenied, allowd, blockd, alreadychecking, btnlic, btnpro, checkint, freev, prov, giveaway As String
     Public newversion, nsecure, secure, rulesuccess, sure, updated, ransomwarn As String
     Public errormsg, updcancel, wasblocked As String
@@ -36,7 +36,7 @@ Partial Public Class Main
         Try
             ComboBox1.Items.Clear()
             For Each foundFile As String In Directory.GetFiles(Application.StartupPath & "\language\", "*.lng", SearchOption.TopDirectoryOnly)
-                ComboBox1.Items.Add(getfilenameonly2(foundFile))
+                ComboBox1.Items.Add(getfilenamewithoutext(foundFile))
             Next
         Catch ex As Exception
             ComboBox1.Items.Add("English")
@@ -238,7 +238,7 @@ Partial Public Class Main
         drag = False
     End Sub
 
-    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If (My.Settings.passwordset) Then
             If (My.Settings.protectlicense) Then
                 login.formw = "license"
@@ -347,7 +347,7 @@ Partial Public Class Main
             Dim vendoruptodate, compuptodate, newversioncheck As Boolean
             Dim isversion As String
             newversioncheck = True
-            Invoke(Sub() label15again())
+            Invoke(Sub() showchecking())
 
             vendoruptodate = False
             compuptodate = False
@@ -404,7 +404,7 @@ Partial Public Class Main
             End Try
 
             If vendoruptodate = True And compuptodate = True Then
-                Invoke(Sub() label1again())
+                Invoke(Sub() showuptodate())
                 loaddb()
                 If silent = False And newversioncheck = True Then
                     MsgBox(updated, MsgBoxStyle.Information)
@@ -430,7 +430,7 @@ Partial Public Class Main
         End Try
     End Sub
 
-    Private Sub vendordownlaod_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles vendordownlaod.DownloadFileCompleted
+    Private Sub vendordownload_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles vendordownload.DownloadFileCompleted
         Try
             If e.Error Is Nothing And Not e.Cancelled Then
                 File.Copy(Application.StartupPath + "\malvendor2.db", Application.StartupPath + "\malvendor.db", True)
@@ -443,7 +443,7 @@ Partial Public Class Main
         vendorupdatec = True
     End Sub
 
-    Private Sub compdownlaod_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles compdownlaod.DownloadFileCompleted
+    Private Sub compdownload_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles compdownload.DownloadFileCompleted
         Try
             If e.Error Is Nothing And Not e.Cancelled Then
                 File.Copy(Application.StartupPath + "\complist2.db", Application.StartupPath + "\complist.db", True)
@@ -578,24 +578,24 @@ Partial Public Class Main
 
     Private Sub startdownloads()
         If vendorupdatec = False Then
-            vendordownlaod = New WebClient
-            vendordownlaod.DownloadFileAsync(New Uri("http://cloud.vendor-site.example/database/malvendor.db"), Application.StartupPath + "\malvendor2.db")
+            vendordownload = New WebClient
+            vendordownload.DownloadFileAsync(New Uri("http://cloud.vendor-site.example/database/malvendor.db"), Application.StartupPath + "\malvendor2.db")
         End If
         If compupdatec = False Then
-            compdownlaod = New WebClient
-            compdownlaod.DownloadFileAsync(New Uri("http://cloud.vendor-site.example/database/complist.db"), Application.StartupPath + "\complist2.db")
+            compdownload = New WebClient
+            compdownload.DownloadFileAsync(New Uri("http://cloud.vendor-site.example/database/complist.db"), Application.StartupPath + "\complist2.db")
         End If
         Timer1.Start()
     End Sub
 
     ' The update area: Label23 shows the last check, grey while checking, orange while a
     ' database downloads and green when all is current.
-    Private Sub label15again()
+    Private Sub showchecking()
         Label23.ForeColor = Color.Gray
         Label23.Text = My.Settings.lu
     End Sub
 
-    Private Sub label1again()
+    Private Sub showuptodate()
         Label23.ForeColor = Color.FromArgb(28, 147, 64)
         Label23.Text = My.Settings.lu
         Button10.Enabled = True
