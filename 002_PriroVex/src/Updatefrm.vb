@@ -23,24 +23,20 @@ Public Class Updatefrm
     Private Sub FormMenu_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FormMenu.MouseUp
         drag = False
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Updatefrm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Location = New Point(Screen.PrimaryScreen.WorkingArea.Width - Me.Width, Screen.PrimaryScreen.WorkingArea.Height - Me.Height)
         load_lng()
         Try
             Dim wc As New System.Net.WebClient
-            Dim tstr1 As New TextBox
-            Dim tstr2 As New TextBox
             Dim content As String = wc.DownloadString("http://updates.example/download/furl.txt")
-            tstr1.Text = content
-            tstr2.Text = Application.StartupPath & "\Telvevik Firewall Updater.exe"
-            Me.webclient1.DownloadFileAsync(New System.Uri(tstr1.Text), tstr2.Text)
+            Me.webclient1.DownloadFileAsync(New System.Uri(content), Application.StartupPath & "\Telvevik Firewall Updater.exe")
         Catch ex As Exception
             MsgBox(Main.errormsg, MsgBoxStyle.Critical)
             Me.Close()
         End Try
 
     End Sub
-    Private Sub webclient1_DownloadFileCompleted1(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles webclient1.DownloadFileCompleted
+    Private Sub webclient1_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles webclient1.DownloadFileCompleted
         If Not e.Cancelled AndAlso e.Error Is Nothing Then
             System.Diagnostics.Process.Start(Application.StartupPath & "\Telvevik Firewall Updater.exe", "-silentupdate")
         End If
@@ -49,7 +45,7 @@ Public Class Updatefrm
 
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim msgans As MsgBoxResult = MsgBox(Main.updcancel, 4, "PriroVex")
+        Dim msgans As MsgBoxResult = MsgBox(Main.updcancel, MsgBoxStyle.YesNo, "PriroVex")
         If msgans = MsgBoxResult.Yes Then
             webclient1.CancelAsync()
             Me.Close()

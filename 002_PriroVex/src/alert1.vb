@@ -27,11 +27,11 @@ Public Class alert1
     End Sub
     Shared Function isenabledd()
 
-        Dim profile1 As String = My.Computer.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Services\SharedAccess\Parameters\FirewallPolicy\StandardProfile").GetValue("EnableFirewall")
-        Dim profile0 As String = My.Computer.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Services\SharedAccess\Parameters\FirewallPolicy\PublicProfile").GetValue("EnableFirewall")
+        Dim standardprofile As String = My.Computer.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Services\SharedAccess\Parameters\FirewallPolicy\StandardProfile").GetValue("EnableFirewall")
+        Dim publicprofile As String = My.Computer.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Services\SharedAccess\Parameters\FirewallPolicy\PublicProfile").GetValue("EnableFirewall")
         ' Both Standard and Public profiles must have EnableFirewall = 1. Any other value in
         ' either counts as off.
-        If profile1 = 1 And profile0 = 1 Then
+        If standardprofile = 1 And publicprofile = 1 Then
             Return True
         Else
             Return False
