@@ -57,14 +57,12 @@ Partial Public Class Main
 
     Private Sub firewall()
         Dim strnetst As String
-        Dim stridss As String
-        Dim strsrc As String
+        Dim strline As String
+        Dim strremote As String
         Dim b As Integer
         Do
             If My.Settings.firewall Then
                 Dim myProcess1 As New ProcessInfo()
-                Dim textBox19 As New TextBox()
-                textBox19.Multiline = True
                 Dim aProcess As New Process()
                 Dim aStartInfo As New ProcessStartInfo("cmd.exe", "/C netstat -n -o -a")
                 aStartInfo.UseShellExecute = False
@@ -79,22 +77,22 @@ Partial Public Class Main
                     strnetst = myStreamReader.ReadToEnd()
                 End Using
                 aProcess.WaitForExit()
-                textBox19.Text = strnetst
+                Dim lines() As String = strnetst.Split(New String() {vbCrLf, vbLf, vbCr}, StringSplitOptions.None)
                 aProcess.Close()
                 ' From here on any failing statement is skipped rather than thrown. This keeps the
                 ' endless loop alive when a process exits between the netstat snapshot and
                 ' GetProcessById.
                 On Error Resume Next
-                For b = 4 To textBox19.Lines.Count - 1
+                For b = 4 To lines.Count - 1
                     If blockedfire = True Then
-                        stridss = textBox19.Lines(b).ToString
-                        If Not stridss = "" Then
-                            Dim adrs() As String = Split(Trim(stridss), " ")
-                            strsrc = Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right(stridss, 46), 22)
+                        strline = lines(b)
+                        If Not strline = "" Then
+                            Dim adrs() As String = Split(Trim(strline), " ")
+                            strremote = Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right(strline, 46), 22)
                             ' The last five characters of the line are the PID column. A PID with
                             ' more than five digits would be cut short and point at the wrong
                             ' process.
-                            myProcess1.myPID = Microsoft.VisualBasic.Right(stridss, 5)
+                            myProcess1.myPID = Microsoft.VisualBasic.Right(strline, 5)
                             myProcess1.pname = System.Diagnostics.Process.GetProcessById(myProcess1.myPID).ProcessName
                             If getfile(myProcess1.myPID) = False Then Continue For
                             ' By this point exepath must hold the program's path. When it is empty,
@@ -184,9 +182,7 @@ Partial Public Class Main
                                             Invoke(New DA(AddressOf myProcess1.newprompt)) : Invoke(New DA(AddressOf myProcess1.promptpath)) : Invoke(New DA(AddressOf myProcess1.promptpid))
                                             Dim ip As String
                                             Dim po() As String
-                                            Dim tst As New TextBox()
-                                            tst.Text = strsrc
-                                            po = tst.Text.Split(":")
+                                            po = strremote.Split(":")
                                             ip = po(0)
                                             myProcess1.pport = po(1)
                                             Invoke(New DA(AddressOf myProcess1.promptport)) : Invoke(New DA(AddressOf myProcess1.placeprompt)) : Invoke(New DA(AddressOf myProcess1.showprompt))
@@ -217,36 +213,36 @@ Partial Public Class Main
         ' The log line is written before the kill is tried, so it is logged even when the kill
         ' fails. With no row chosen there is nothing to end.
         If ListView1.FocusedItem Is Nothing Then Exit Sub
-        Dim lol As New StreamWriter(Application.StartupPath + "\logs\logs.txt", True)
-        lol.WriteLine(ListView1.FocusedItem.Text + networkterminate + "," + CStr(DateTime.Now))
-        lol.Close()
-        Dim lop As New TextBox()
+        Dim logfile As New StreamWriter(Application.StartupPath + "\logs\logs.txt", True)
+        logfile.WriteLine(ListView1.FocusedItem.Text + networkterminate + "," + CStr(DateTime.Now))
+        logfile.Close()
+        Dim procname As String = ""
         On Error Resume Next
-        lop.Text = System.Diagnostics.Process.GetProcessById(ListView1.FocusedItem.Text).ProcessName.ToString
+        procname = System.Diagnostics.Process.GetProcessById(ListView1.FocusedItem.Text).ProcessName
         ' Every process with the same name as the selected PID is killed, not only that PID.
         ' Picking one browser connection ends all its instances.
         For Each p As Process In System.Diagnostics.Process.GetProcesses
-            If p.ProcessName = lop.Text Then
+            If p.ProcessName = procname Then
                 p.Kill()
             End If
         Next
         listfire()
     End Sub
     Private Sub AddToBlockedFilesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AddToBlockedFilesToolStripMenuItem.Click
-        Dim ff As New Label
+        Dim fpath As String
         Try
             ' Rules are keyed on the full executable path from MainModule, not the process name.
-            ff.Text = System.Diagnostics.Process.GetProcessById(ListView1.FocusedItem.Text).MainModule.FileName
-            blocklist.Add(ff.Text)
+            fpath = System.Diagnostics.Process.GetProcessById(ListView1.FocusedItem.Text).MainModule.FileName
+            blocklist.Add(fpath)
             ' rules.db is rewritten from scratch on each change, trusted entries first and then
             ' blocked ones. Each line is "path," followed by the rule label.
             Dim Key As New StreamWriter(Application.StartupPath + "\" + "rules.db")
             Dim cnts As Integer
             For cnts = 0 To safelist.Count - 1
-                Key.WriteLine(safelist.Item(cnts).ToString + "," + rulesafe)
+                Key.WriteLine(safelist.Item(cnts) + "," + rulesafe)
             Next cnts
             For cnts = 0 To blocklist.Count - 1
-                Key.WriteLine(blocklist.Item(cnts).ToString + "," + ruleblock)
+                Key.WriteLine(blocklist.Item(cnts) + "," + ruleblock)
             Next cnts
             Key.Close()
         Catch ex As Exception
@@ -254,19 +250,19 @@ Partial Public Class Main
         End Try
     End Sub
     Private Sub AddToTrustedFilesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AddToTrustedFilesToolStripMenuItem.Click
-        Dim ff As New Label
+        Dim fpath As String
         Try
-            ff.Text = System.Diagnostics.Process.GetProcessById(ListView1.FocusedItem.Text).MainModule.FileName
-            safelist.Add(ff.Text)
+            fpath = System.Diagnostics.Process.GetProcessById(ListView1.FocusedItem.Text).MainModule.FileName
+            safelist.Add(fpath)
             ' Same full rewrite of rules.db as when blocking, so both lists must be complete in
             ' memory before this runs.
             Dim Key As New StreamWriter(Application.StartupPath + "\" + "rules.db")
             Dim cnts As Integer
             For cnts = 0 To safelist.Count - 1
-                Key.WriteLine(safelist.Item(cnts).ToString + "," + rulesafe)
+                Key.WriteLine(safelist.Item(cnts) + "," + rulesafe)
             Next cnts
             For cnts = 0 To blocklist.Count - 1
-                Key.WriteLine(blocklist.Item(cnts).ToString + "," + ruleblock)
+                Key.WriteLine(blocklist.Item(cnts) + "," + ruleblock)
             Next cnts
             Key.Close()
         Catch ex As Exception
@@ -295,24 +291,24 @@ Partial Public Class Main
         Dim ctu As Integer
         Dim prot As String
         Dim src As String
-        Dim pport As String
-        Dim dst As String
+        Dim remote As String
+        Dim state As String
         Dim pid As String
         For ctu = 4 To TextBox1.Lines.Count - 1
-            Dim str As String = TextBox1.Lines(ctu).ToString
+            Dim str As String = TextBox1.Lines(ctu)
             If Not str = "" Then
                 On Error Resume Next
                 adrs = Split(Trim(str), " ")
                 prot = adrs(0)
                 src = Trim(adrs(4))
-                dst = Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right(str, 21), 15)
-                pport = Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right(str, 46), 22)
+                state = Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right(str, 21), 15)
+                remote = Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right(str, 46), 22)
                 pid = Microsoft.VisualBasic.Right(str, 5)
                 Dim l As New ListViewItem(pid)
                 l.SubItems.Add(Trim(prot))
                 l.SubItems.Add(Trim(src))
-                l.SubItems.Add(Trim(pport))
-                l.SubItems.Add(Trim(dst))
+                l.SubItems.Add(Trim(remote))
+                l.SubItems.Add(Trim(state))
                 l.SubItems.Add(System.Diagnostics.Process.GetProcessById(pid).ProcessName)
                 ListView1.Items.AddRange(New ListViewItem() {l})
             End If

@@ -22,10 +22,10 @@ Partial Public Class Main
             Dim file As System.IO.StreamWriter
             file = New System.IO.StreamWriter(Application.StartupPath & "\rules.db")
             For x = 0 To safelist.Count - 1
-                file.WriteLine(safelist(x).ToString & "," & rulesafe)
+                file.WriteLine(safelist(x) & "," & rulesafe)
             Next
             For x = 0 To blocklist.Count - 1
-                file.WriteLine(blocklist(x).ToString & "," & ruleblock)
+                file.WriteLine(blocklist(x) & "," & ruleblock)
             Next
             file.Close()
 
@@ -43,10 +43,10 @@ Partial Public Class Main
             Dim file As System.IO.StreamWriter
             file = New System.IO.StreamWriter(Application.StartupPath & "\rules.db")
             For x = 0 To safelist.Count - 1
-                file.WriteLine(safelist(x).ToString & "," & rulesafe)
+                file.WriteLine(safelist(x) & "," & rulesafe)
             Next
             For x = 0 To blocklist.Count - 1
-                file.WriteLine(blocklist(x).ToString & "," & ruleblock)
+                file.WriteLine(blocklist(x) & "," & ruleblock)
             Next
             file.Close()
         Catch ex As Exception
@@ -207,10 +207,10 @@ Partial Public Class Main
                 Dim file As System.IO.StreamWriter
                 file = New System.IO.StreamWriter(Application.StartupPath & "\rules.db")
                 For x = 0 To safelist.Count - 1
-                    file.WriteLine(safelist(x).ToString & "," & rulesafe)
+                    file.WriteLine(safelist(x) & "," & rulesafe)
                 Next
                 For x = 0 To blocklist.Count - 1
-                    file.WriteLine(blocklist(x).ToString & "," & ruleblock)
+                    file.WriteLine(blocklist(x) & "," & ruleblock)
                 Next
                 file.Close()
                 MsgBox(rulesuccess, MsgBoxStyle.Information)
