@@ -64,7 +64,7 @@ Public Class alert1
         load_lng()
         If My.Settings.logs = True Then
             Dim streamWriter As New System.IO.StreamWriter(Application.StartupPath & "\logs\logs.txt", True)
-            streamWriter.WriteLine([Label2].Text & " " & Main.wasblocked & "," & DateTime.Now)
+            streamWriter.WriteLine(Label2.Text & " " & Main.wasblocked & "," & DateTime.Now)
             streamWriter.Close()
         End If
         Timer1.Start()
