@@ -258,8 +258,15 @@ Friend Module App
         Return If(File.Exists(f), File.ReadAllText(f), "")
     End Function
 
+    ''' <summary>
+    ''' Read by cat: Mono checks file sharing within a process, so a read of the tests' own could
+    ''' make the program's append to the same file fail.
+    ''' </summary>
     Public Function DirFile(ByVal name As String) As String
         Dim f As String = Path.Combine(Dir, name)
-        Return If(File.Exists(f), File.ReadAllText(f), "")
+        If Not File.Exists(f) Then Return ""
+        Using p = Process.Start(New ProcessStartInfo("cat", """" & f & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Return p.StandardOutput.ReadToEnd()
+        End Using
     End Function
 End Module
